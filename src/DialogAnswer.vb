@@ -104,7 +104,8 @@ Public Class DialogAnswer
         ElseIf frmMain.RadioButtonMogishiken.Checked = True Then
         End If
         frmMain.NumericUpDownToneFreq.Enabled = False
-        frmMain.PanelEnglish.Enabled = False
+        frmMain.PanelEnglish.Enabled = Not BlOptionSelectedEnglishCw
+        frmMain.PanelJapanese.Enabled = BlOptionSelectedEnglishCw
         LabelAnswer.Text = ""
         RichTextBoxAnswer.Text = ""
     End Sub
@@ -122,6 +123,7 @@ Public Class DialogAnswer
         frmMain.TimerWaitPlayingCw.Enabled = False
         '各ボタン等を有効に
         frmMain.RadioButtonHugoulkakunin.Enabled = True
+        frmMain.CheckBoxHugoukakuninKeyOn.Enabled = True
         frmMain.RadioButton1Mojijushin.Enabled = True
         frmMain.RadioButtonKikinagashi.Enabled = True
         frmMain.RadioButtonMogishiken.Enabled = True

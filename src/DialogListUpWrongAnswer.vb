@@ -8,13 +8,12 @@ Imports System.Windows.Forms
 ''' </summary>
 Public Class DialogListUpWrongAnswer
     ''' <summary>
-    ''' Holds the miss list text as it is built at load. It is a field, so it keeps its content for
-    ''' as long as this form instance lives; only OK clears it.
+    ''' Holds the miss list text as it is built at load. Load and OK clear it.
     ''' </summary>
     Dim HuseikaiList_Buf As String
     ''' <summary>
-    ''' Counts the entries written to the list so far and decides where line breaks go. Like the
-    ''' buffer, it keeps its value between loads of the same instance unless OK resets it.
+    ''' Counts the entries written to the list so far and decides where line breaks go. Load and OK
+    ''' reset it.
     ''' </summary>
     Dim Cr_Counter As Integer
 
@@ -197,6 +196,8 @@ Public Class DialogListUpWrongAnswer
         Dim AllQjn As Integer   '総問題数
         Dim Seikaisuu As Integer    '正解数
         Dim Persent As Single
+        HuseikaiList_Buf = ""
+        Cr_Counter = 0
         ' Sets the outer width at load, whatever size the designer and font scaling produced.
         Me.Width = 449
         ' The counts are taken from the text of frmMain's labels, so those labels must hold plain

@@ -515,6 +515,7 @@ Partial Class DialogMakeWaveFileOption
         Me.Controls.Add(Me.GroupBox2)
         Me.Controls.Add(Me.TableLayoutPanel1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.KeyPreview = True
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "DialogMakeWaveFileOption"

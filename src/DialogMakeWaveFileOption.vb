@@ -388,7 +388,7 @@ frmMain.NumericUpDownMogishikenJushin.Value > 15 Then
         ' A spin step raises the total by one, so going over the limit shows up as exactly
         ' MAX_MAKE_FILES + 1. The count is stepped back by one. For example, 2+2+1+0 = 5, then
         ' 5Moji goes to 3, the total is 6, and it returns to 2.
-        If PvIntCount5Moji + PvIntCountHuteicyou + PvIntCountGijieibun + PvIntCountText = MAX_MAKE_FILES + 1 Then
+        If PvIntCount5Moji + PvIntCountHuteicyou + If(BlOptionSelectedEnglishCw, PvIntCountGijieibun, PvIntCountGijiwabun) + PvIntCountText = MAX_MAKE_FILES + 1 Then
             MsgBox("最大作成ファイル数の制限に達しました。", MsgBoxStyle.Exclamation, "確認")
             PvIntCount5Moji -= 1
             ' Setting Value raises ValueChanged again. That nested call sees a total of 5 and sets
@@ -397,10 +397,10 @@ frmMain.NumericUpDownMogishikenJushin.Value > 15 Then
         End If
 
         ' OK_Button and ButtonReset are usable only while at least one file is requested.
-        If PvIntCount5Moji + PvIntCountHuteicyou + PvIntCountGijieibun + PvIntCountText > 0 Then
+        If PvIntCount5Moji + PvIntCountHuteicyou + If(BlOptionSelectedEnglishCw, PvIntCountGijieibun, PvIntCountGijiwabun) + PvIntCountText > 0 Then
             OK_Button.Enabled = True
             ButtonReset.Enabled = True
-        ElseIf PvIntCount5Moji + PvIntCountHuteicyou + PvIntCountGijieibun + PvIntCountText = 0 Then
+        ElseIf PvIntCount5Moji + PvIntCountHuteicyou + If(BlOptionSelectedEnglishCw, PvIntCountGijieibun, PvIntCountGijiwabun) + PvIntCountText = 0 Then
             OK_Button.Enabled = False
             ButtonReset.Enabled = False
         End If
@@ -412,16 +412,16 @@ frmMain.NumericUpDownMogishikenJushin.Value > 15 Then
 
         PvIntCountHuteicyou = Convert.ToInt32(NumericUpDownHuteichou.Value)
 
-        If PvIntCount5Moji + PvIntCountHuteicyou + PvIntCountGijieibun + PvIntCountText = MAX_MAKE_FILES + 1 Then
+        If PvIntCount5Moji + PvIntCountHuteicyou + If(BlOptionSelectedEnglishCw, PvIntCountGijieibun, PvIntCountGijiwabun) + PvIntCountText = MAX_MAKE_FILES + 1 Then
             MsgBox("最大作成ファイル数の制限に達しました。", MsgBoxStyle.Exclamation, "確認")
             PvIntCountHuteicyou -= 1
             NumericUpDownHuteichou.Value = PvIntCountHuteicyou
         End If
 
-        If PvIntCount5Moji + PvIntCountHuteicyou + PvIntCountGijieibun + PvIntCountText > 0 Then
+        If PvIntCount5Moji + PvIntCountHuteicyou + If(BlOptionSelectedEnglishCw, PvIntCountGijieibun, PvIntCountGijiwabun) + PvIntCountText > 0 Then
             OK_Button.Enabled = True
             ButtonReset.Enabled = True
-        ElseIf PvIntCount5Moji + PvIntCountHuteicyou + PvIntCountGijieibun + PvIntCountText = 0 Then
+        ElseIf PvIntCount5Moji + PvIntCountHuteicyou + If(BlOptionSelectedEnglishCw, PvIntCountGijieibun, PvIntCountGijiwabun) + PvIntCountText = 0 Then
             OK_Button.Enabled = False
         End If
 
@@ -553,7 +553,7 @@ frmMain.NumericUpDownMogishikenJushin.Value > 15 Then
             PvIntCountText = 0
         End If
 
-        If PvIntCount5Moji + PvIntCountHuteicyou + PvIntCountGijieibun + PvIntCountText = MAX_MAKE_FILES + 1 Then
+        If PvIntCount5Moji + PvIntCountHuteicyou + If(BlOptionSelectedEnglishCw, PvIntCountGijieibun, PvIntCountGijiwabun) + PvIntCountText = MAX_MAKE_FILES + 1 Then
             MsgBox("最大作成ファイル数の制限に達しました。", MsgBoxStyle.Exclamation, "確認")
             PvIntCountText = 0
             ' Unchecking raises CheckedChanged again, which zeroes the count and sets the button
@@ -562,10 +562,10 @@ frmMain.NumericUpDownMogishikenJushin.Value > 15 Then
             Exit Sub
         End If
 
-        If PvIntCount5Moji + PvIntCountHuteicyou + PvIntCountGijieibun + PvIntCountText > 0 Then
+        If PvIntCount5Moji + PvIntCountHuteicyou + If(BlOptionSelectedEnglishCw, PvIntCountGijieibun, PvIntCountGijiwabun) + PvIntCountText > 0 Then
             OK_Button.Enabled = True
             ButtonReset.Enabled = True
-        ElseIf PvIntCount5Moji + PvIntCountHuteicyou + PvIntCountGijieibun + PvIntCountText = 0 Then
+        ElseIf PvIntCount5Moji + PvIntCountHuteicyou + If(BlOptionSelectedEnglishCw, PvIntCountGijieibun, PvIntCountGijiwabun) + PvIntCountText = 0 Then
             OK_Button.Enabled = False
         End If
 
@@ -575,5 +575,109 @@ frmMain.NumericUpDownMogishikenJushin.Value > 15 Then
     Private Sub NumericUpDownExamTime_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDownExamTime.ValueChanged
 
 
+    End Sub
+
+    ''' <summary>
+    ''' Makes several mock-exam WAVE files, each with its .txt transcript, with this dialog's own
+    ''' speed, tone, quality, volume, bounds and exam time: mode 1 the generated exams counted here,
+    ''' mode 2 one file per checked text of DialogOptionMogishiken's list. The files go to the wave
+    ''' folder of the language beside the program. Esc stops the run; the last call of a run gives
+    ''' the main window back and clears the flags and counters.
+    ''' </summary>
+    Public Sub PlMakeWaveFilesFmMultiText(ByVal intMode As Integer)
+        Dim blEnglish As Boolean = BlOptionSelectedEnglishCw
+        Dim strFolder As String = Application.StartupPath & If(blEnglish, StrSaveMogishikenEnglishMekeWavePath, StrSaveMogishikenJapaneseMekeWavePath)
+        Dim strStamp As String = Format(Now, "yyyyMMdd_HHmmss")
+        Dim intSpeed As Integer = NumericUpDownSpeed.Value
+        Dim intTone As Integer = NumericUpDownToneFreq.Value
+        Dim intTime As Integer = NumericUpDownExamTime.Value
+        Dim strRange As String = If(blEnglish, StrOptionRange, StrJpOptionRange)
+        Dim intDotKept As Integer = IntDot
+        Dim intBoundsKept() As Integer = {IntOptionLower, IntOptionUpper, IntJpOptionLower, IntJpOptionUpper}
+
+        If intMode = 1 Then
+            BlAbortMakeWaveFiles = False
+        ElseIf BlAbortMakeWaveFiles Then
+            Exit Sub
+        End If
+        System.IO.Directory.CreateDirectory(strFolder)
+        ' PlMakeWaveFileTotalSound shows n/total from the English counters in both languages.
+        BlMakeMogishikenMultiWaveFile = True
+        If Not blEnglish Then IntCountTotalMakeWave = IntCountTotalMakeJapaneseWave
+        frmMain.RadioButtonHugoulkakunin.Enabled = False
+        frmMain.RadioButton1Mojijushin.Enabled = False
+        frmMain.RadioButtonKikinagashi.Enabled = False
+        frmMain.RadioButtonMogishiken.Enabled = False
+        frmMain.ComboBoxMogishikenMenu.Enabled = False
+        frmMain.ButtonStart.Enabled = False
+        frmMain.ButtonStop.Enabled = True
+        frmMain.ButtonPass.Enabled = False
+
+        IntDot = ConvCwSpeedToDotLength(intSpeed)
+        Wave_Dot(TrackBarSoundQuality.Value, TrackBarSoundVolume.Value, IntDot, intTone, IntDot, LngSampling)
+        Wave_Dash(TrackBarSoundQuality.Value, TrackBarSoundVolume.Value, IntDot, intTone, IntDot, LngSampling)
+        IntOptionLower = NumericUpDownLowerBound.Value
+        IntOptionUpper = NumericUpDownUpperBound.Value
+        IntJpOptionLower = NumericUpDownLowerBound.Value
+        IntJpOptionUpper = NumericUpDownUpperBound.Value
+
+        If intMode = 1 Then
+            Dim strKinds() As String = {"5moji", "huteichou", "giji"}
+            Dim intCounts() As Integer = {PvIntCount5Moji, PvIntCountHuteicyou, If(blEnglish, PvIntCountGijieibun, PvIntCountGijiwabun)}
+            For intMenu As Integer = 0 To 2
+                If intMenu = 2 And intCounts(2) > 0 AndAlso Not frmMain.PlLoadExamWords() Then Exit For
+                For intFile As Integer = 1 To intCounts(intMenu)
+                    If BlAbortMakeWaveFiles Then Exit For
+                    PlMakeWaveMogishiken(strFolder & strKinds(intMenu) & "_" & strStamp & "_" & intFile & ".wav", intSpeed, intTone, intMenu, intTime, strRange)
+                Next
+            Next
+        Else
+            Dim strPaths() As String = If(blEnglish, StrOptionMogishikenEnglishTextModeLoadPath, StrOptionMogishikenJapaneseTextModeLoadPath)
+            Dim blChecked() As Boolean = If(blEnglish, BlOptionMogishikenEnglishTextModeLoadChecked, BlOptionMogishikenJapaneseTextModeLoadChecked)
+            For intText As Integer = 0 To DialogOptionMogishiken.CheckedListBoxText.Items.Count - 1
+                If BlAbortMakeWaveFiles Then Exit For
+                If Not blChecked(intText) Then Continue For
+                ' Read and framed as DialogOptionMogishiken's double-click does.
+                Dim strLines() As String
+                If blEnglish Then
+                    strLines = System.IO.File.ReadAllLines(strPaths(intText))
+                    If BlOptionAutoAddStartEndCode Then
+                        strLines(0) = "HR HR = " & strLines(0)
+                        strLines(UBound(strLines)) = Trim(strLines(UBound(strLines))) & " +"
+                    End If
+                    StrExamSelectedTextFile = strLines
+                Else
+                    strLines = System.IO.File.ReadAllLines(strPaths(intText), System.Text.Encoding.GetEncoding("shift_jis"))
+                    If BlOptionJpAutoAddStartEndCode Then
+                        strLines(0) = "HR HR [ﾎﾚ] " & strLines(0)
+                        strLines(UBound(strLines)) = Trim(strLines(UBound(strLines))) & " [ﾗﾀ]"
+                    End If
+                    StrExamSelectedJapaneseTextFile = strLines
+                End If
+                PlMakeWaveMogishiken(strFolder & System.IO.Path.GetFileNameWithoutExtension(strPaths(intText)) & "_" & strStamp & ".wav", intSpeed, intTone, 3, intTime, "")
+            Next
+        End If
+
+        IntDot = intDotKept
+        Wave_Dot(DialogOption.TrackBarSoundQuality.Value, DialogOption.TrackBarSoundVolume.Value, IntDot, frmMain.NumericUpDownToneFreq.Value, IntDot, LngSampling)
+        Wave_Dash(DialogOption.TrackBarSoundQuality.Value, DialogOption.TrackBarSoundVolume.Value, IntDot, frmMain.NumericUpDownToneFreq.Value, IntDot, LngSampling)
+        IntOptionLower = intBoundsKept(0)
+        IntOptionUpper = intBoundsKept(1)
+        IntJpOptionLower = intBoundsKept(2)
+        IntJpOptionUpper = intBoundsKept(3)
+
+        ' Mode 1 is followed by mode 2 when texts are wanted too; the run ends after the last.
+        If intMode = 2 Or PvIntCountText = 0 Or BlAbortMakeWaveFiles Then
+            PvAbortMakeWaveFiles()
+            BlMakeMogishikenWaveFile = False
+            BlMakeMogishikenMultiWaveFile = False
+            BlMakeJapaneseMogishikenWaveFile = False
+            BlMakeJapaneseMogishikenMultiWaveFile = False
+            IntCountMakingWave = 0
+            IntCountTotalMakeWave = 0
+            IntCountMakingJapaneseWave = 0
+            IntCountTotalMakeJapaneseWave = 0
+            DialogOptionMogishiken.OK_Button.Text = "OK"
+        End If
     End Sub
 End Class

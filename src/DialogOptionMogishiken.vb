@@ -106,9 +106,10 @@ Public Class DialogOptionMogishiken
                             Exit Select
                         End If
                     End If
-                ElseIf OK_Button.Text = "OK" And ButtonSaveOptions.Enabled = True Then
+                ElseIf OK_Button.Text = "OK" And ButtonSaveOptions.Enabled = True And strFilePath = Nothing Then
                     ' With the "OK" caption, options are saved only when something changed: every
-                    ' edit handler enables ButtonSaveOptions, and saving disables it again.
+                    ' edit handler enables ButtonSaveOptions, and saving disables it again. A new
+                    ' file waiting in the editor is registered below first; closing saves it.
                     PvSaveOptions()
                 End If
                 ' An enabled button with the "保存・登録" caption means a newly created file is still
@@ -196,7 +197,7 @@ Public Class DialogOptionMogishiken
                             Exit Select
                         End If
                     End If
-                ElseIf OK_Button.Text = "OK" And ButtonSaveOptions.Enabled = True Then
+                ElseIf OK_Button.Text = "OK" And ButtonSaveOptions.Enabled = True And strFilePath = Nothing Then
                     PvSaveOptions()
                 End If
                 If ButtonSaveOptions.Text = "保存・登録" And ButtonSaveOptions.Enabled = True Then
@@ -402,14 +403,14 @@ Public Class DialogOptionMogishiken
                     PanelCheckedListBox.Left = 10
                     If intTotal = 0 Then
                         LabelInfoMogishiken.Text = "下のリストに登録ファイルがありません。登録して下さい。"
-                    ElseIf ((intTotal > 0) And (BlMakeMogishikenWaveFile = False) And (frmMain.ButtonStart.Enabled = True)) Then
+                    ElseIf ((intTotal > 0) And (BlMakeJapaneseMogishikenWaveFile = False) And (frmMain.ButtonStart.Enabled = True)) Then
                         LabelInfoMogishiken.Text = ""
-                    ElseIf (frmMain.ButtonStart.Enabled = False) And (BlMakeMogishikenWaveFile = False) Then
+                    ElseIf (frmMain.ButtonStart.Enabled = False) And (BlMakeJapaneseMogishikenWaveFile = False) Then
                         LabelInfoMogishiken.Text = "下のリストから出題したいファイルを選択（クリック）して下さい。"
                         ButtonCancelMogishiken.Text = "出題キャンセル"
-                    ElseIf (BlMakeMogishikenWaveFile = True) And (BlMakeMogishikenMultiWaveFile = True) Then
+                    ElseIf (BlMakeJapaneseMogishikenWaveFile = True) And (BlMakeJapaneseMogishikenMultiWaveFile = True) Then
                         LabelInfoMogishiken.Text = "下のリストから作成したいファイルにチェックマークをつけて下さい。"
-                    ElseIf (BlMakeMogishikenWaveFile = True) And (BlMakeMogishikenMultiWaveFile = False) Then
+                    ElseIf (BlMakeJapaneseMogishikenWaveFile = True) And (BlMakeJapaneseMogishikenMultiWaveFile = False) Then
                         LabelInfoMogishiken.Text = "下のリストから作成したいファイルを選択（クリック）して下さい。"
                     End If
                     LabelInfoMogishiken.Visible = True
@@ -467,7 +468,7 @@ Public Class DialogOptionMogishiken
 
         ' When choosing at issue time (mode 2) while Start is disabled, nothing is saved on close.
         ' Otherwise the radio choice is mirrored to DialogOption and the options are saved.
-        If IntOptionEnglishTextSelectMode = 2 And (frmMain.ButtonStart.Enabled = False) Then
+        If If(BlOptionSelectedEnglishCw, IntOptionEnglishTextSelectMode, IntOptionJapaneseTextSelectMode) = 2 And (frmMain.ButtonStart.Enabled = False) Then
             ButtonCancelMogishiken.Enabled = False
             LabelInfoMogishiken.Visible = False
             TimerBlinkTask.Enabled = False
@@ -531,7 +532,7 @@ Public Class DialogOptionMogishiken
                 If intTotal > 0 Then
                     Dim intCount As Integer
                     Dim strLoadFmFile() As String
-                    For intCount = 0 To intTotal - 1
+                    For intCount = intTotal - 1 To 0 Step -1
                         Try
                             ' The lines read are not kept. The read serves to check that each
                             ' registered file still exists.
@@ -574,13 +575,9 @@ Public Class DialogOptionMogishiken
                                     End If
                                 Next
                             End If
-                            ' The For bound was fixed when the loop began, so the count is re-read
-                            ' after a removal. The scan stops once intCount reaches the new last
-                            ' index.
+                            ' The scan runs from the last entry down, so a removal moves only
+                            ' entries already checked. The count is re-read after it.
                             intTotal = CheckedListBoxText.Items.Count
-                            If intCount = intTotal - 1 Then
-                                Exit For
-                            End If
                         End Try
                     Next
                 End If
@@ -601,7 +598,7 @@ Public Class DialogOptionMogishiken
                 If intTotal > 0 Then
                     Dim intCount As Integer
                     Dim strLoadFmFile() As String
-                    For intCount = 0 To intTotal - 1
+                    For intCount = intTotal - 1 To 0 Step -1
                         Try
                             strLoadFmFile = System.IO.File.ReadAllLines(StrOptionMogishikenEnglishTextModeLoadPath(intCount))
                         Catch ex As System.IO.DirectoryNotFoundException
@@ -635,23 +632,20 @@ Public Class DialogOptionMogishiken
                                 Next
                             End If
                             intTotal = CheckedListBoxText.Items.Count
-                            If intCount = intTotal - 1 Then
-                                Exit For
-                            End If
                         End Try
                     Next
                 End If
         End Select
         If intTotal = 0 Then
             LabelInfoMogishiken.Text = "下のリストに登録ファイルがありません。登録して下さい。"
-        ElseIf ((intTotal > 0) And (BlMakeMogishikenWaveFile = False) And (frmMain.ButtonStart.Enabled = True)) Then
+        ElseIf ((intTotal > 0) And (If(BlOptionSelectedEnglishCw, BlMakeMogishikenWaveFile, BlMakeJapaneseMogishikenWaveFile) = False) And (frmMain.ButtonStart.Enabled = True)) Then
             LabelInfoMogishiken.Text = ""
-        ElseIf (frmMain.ButtonStart.Enabled = False) And (BlMakeMogishikenWaveFile = False) Then
+        ElseIf (frmMain.ButtonStart.Enabled = False) And (If(BlOptionSelectedEnglishCw, BlMakeMogishikenWaveFile, BlMakeJapaneseMogishikenWaveFile) = False) Then
             LabelInfoMogishiken.Text = "下のリストから出題したいファイルを選択（クリック）して下さい。"
             ButtonCancelMogishiken.Text = "出題キャンセル"
-        ElseIf (BlMakeMogishikenWaveFile = True) And (BlMakeMogishikenMultiWaveFile = True) Then
+        ElseIf (If(BlOptionSelectedEnglishCw, BlMakeMogishikenWaveFile, BlMakeJapaneseMogishikenWaveFile) = True) And (If(BlOptionSelectedEnglishCw, BlMakeMogishikenMultiWaveFile, BlMakeJapaneseMogishikenMultiWaveFile) = True) Then
             LabelInfoMogishiken.Text = "下のリストから作成したいファイルにチェックマークをつけて下さい。"
-        ElseIf (BlMakeMogishikenWaveFile = True) And (BlMakeMogishikenMultiWaveFile = False) Then
+        ElseIf (If(BlOptionSelectedEnglishCw, BlMakeMogishikenWaveFile, BlMakeJapaneseMogishikenWaveFile) = True) And (If(BlOptionSelectedEnglishCw, BlMakeMogishikenMultiWaveFile, BlMakeJapaneseMogishikenMultiWaveFile) = False) Then
             LabelInfoMogishiken.Text = "下のリストから作成したいファイルを選択（クリック）して下さい。"
         End If
         LabelInfoMogishiken.Visible = True
@@ -756,14 +750,14 @@ Public Class DialogOptionMogishiken
                     frmMain.StrAnswerMogi = ""
                     frmMain.IntCountStrMogiLen = 0
                     IntCountStartEnd = 0
-                    StrExamSelectedTextFile = Nothing
+                    StrExamSelectedJapaneseTextFile = Nothing
                     BlMakeMogiText = CStr(False)
                     frmMain.PanelEnglish.Enabled = False
                     LabelInfoMogishiken.Text = "出題中"
                     Dim selepath As Integer = CheckedListBoxText.SelectedIndex
                     Dim inputstr() As String
                     Try
-                        inputstr = System.IO.File.ReadAllLines(StrOptionMogishikenJapaneseTextModeLoadPath(selepath))
+                        inputstr = System.IO.File.ReadAllLines(StrOptionMogishikenJapaneseTextModeLoadPath(selepath), System.Text.Encoding.GetEncoding("shift_jis"))
                     Catch ex As System.IO.FileNotFoundException
                         Dim resulttest As Object
                         resulttest = MsgBox("登録したファイルが見つかりません。登録を削除してください。", MsgBoxStyle.Critical Or MsgBoxStyle.OkCancel, "確認")
@@ -776,7 +770,7 @@ Public Class DialogOptionMogishiken
                         End Select
                         Exit Sub
                     End Try
-                    StrExamSelectedTextFile = inputstr
+                    StrExamSelectedJapaneseTextFile = inputstr
                     ButtonCancelMogishiken.Text = "出題中止"
                     frmMain.TimerPlayingMogishiken.Enabled = True
                 End If
@@ -793,12 +787,12 @@ Public Class DialogOptionMogishiken
     ''' </summary>
     Private Sub CheckedListBoxText_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles CheckedListBoxText.ItemCheck
         Dim intSelectIndex As Integer
-        intSelectIndex = CheckedListBoxText.SelectedIndex
+        intSelectIndex = e.Index
         ButtonRemoveOne.Enabled = True
         ButtonRemoveAll.Enabled = True
         Select Case BlOptionSelectedEnglishCw
             Case True
-                If intSelectIndex >= 0 Then
+                If intSelectIndex <= UBound(BlOptionMogishikenEnglishTextModeLoadChecked) Then
                     If CheckedListBoxText.GetItemCheckState(intSelectIndex) = CheckState.Checked Then
                         BlOptionMogishikenEnglishTextModeLoadChecked(intSelectIndex) = False
                     ElseIf CheckedListBoxText.GetItemCheckState(intSelectIndex) = CheckState.Unchecked Then
@@ -806,7 +800,7 @@ Public Class DialogOptionMogishiken
                     End If
                 End If
             Case False
-                If intSelectIndex >= 0 Then
+                If intSelectIndex <= UBound(BlOptionMogishikenJapaneseTextModeLoadChecked) Then
                     If CheckedListBoxText.GetItemCheckState(intSelectIndex) = CheckState.Checked Then
                         BlOptionMogishikenJapaneseTextModeLoadChecked(intSelectIndex) = False
                     ElseIf CheckedListBoxText.GetItemCheckState(intSelectIndex) = CheckState.Unchecked Then
@@ -935,7 +929,7 @@ Public Class DialogOptionMogishiken
                         ButtonRemoveAll.Enabled = False
                         Exit Sub
                     End If
-                ElseIf (frmMain.ButtonStart.Enabled = False) And (BlMakeMogishikenWaveFile = True) And (BlMakeMogishikenMultiWaveFile = False) Then
+                ElseIf (frmMain.ButtonStart.Enabled = False) And (BlMakeJapaneseMogishikenWaveFile = True) And (BlMakeJapaneseMogishikenMultiWaveFile = False) Then
                     Dim intIndex As Integer = CheckedListBoxText.SelectedIndex
                     Dim strFileForMakeWave() As String
                     ' Japanese files are read as Shift_JIS, while the English branch reads with
@@ -982,14 +976,14 @@ Public Class DialogOptionMogishiken
                             End If
                         Next
                         StrExamSelectedJapaneseTextFile = strFileForMakeWave
-                        If BlMakeMogishikenWaveFile = False Then
+                        If BlMakeJapaneseMogishikenWaveFile = False Then
                             frmMain.TimerPlayingMogishiken.Enabled = True
-                        ElseIf BlMakeMogishikenWaveFile = True Then
+                        ElseIf BlMakeJapaneseMogishikenWaveFile = True Then
                             frmMain.ToolStripProgressBarMain.Visible = True
                             frmMain.ToolStripStatusLabelMain.Visible = True
                             frmMain.ToolStripStatusLabelMain.Text = "WAVEファイル作成中..."
                             PlMakeWaveMogishiken(StrSaveWavePathName, IntJpOptionSpeed, IntJpOptionTone, 3, IntJpOptionExamTime, "")
-                            BlMakeMogishikenWaveFile = False
+                            BlMakeJapaneseMogishikenWaveFile = False
                             frmMain.RadioButtonHugoulkakunin.Enabled = True
                             frmMain.RadioButton1Mojijushin.Enabled = True
                             frmMain.RadioButtonKikinagashi.Enabled = True
