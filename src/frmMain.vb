@@ -31,6 +31,8 @@ Public Class frmMain
     Private BlLanguageShown As Boolean
     Private BlSettingLetters As Boolean
     Private BlWaitingAnswer As Boolean
+    ''' <summary>The height of the full window, kept when it first becomes compact.</summary>
+    Private IntFullClientHeight As Integer
 
     ''' <summary>The 49 English tokens in the order of BlOptionEnglish(1 to 49).</summary>
     Private ReadOnly StrEnglishLetters() As String = {"A", "B", "C", "D", "E", "F", "G", "H", "I", "J", "K", "L", "M", "N", "O", "P", "Q", "R", "S", "T", "U", "V", "W", "X", "Y", "Z", _
@@ -161,8 +163,10 @@ Public Class frmMain
     End Sub
 
     Private Sub ミニサイズウィンドウWToolStripMenuItem_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ミニサイズウィンドウWToolStripMenuItem.CheckedChanged
-        ' The compact window keeps the modes, the buttons and the status strip.
-        Me.ClientSize = New Size(640, If(ミニサイズウィンドウWToolStripMenuItem.Checked, 236, 386))
+        ' The compact window keeps the modes, the buttons and the status strip. Its sizes follow the
+        ' form's scaling to its font: the first call, always to compact, keeps the full height.
+        If IntFullClientHeight = 0 Then IntFullClientHeight = Me.ClientSize.Height
+        Me.ClientSize = New Size(Me.ClientSize.Width, If(ミニサイズウィンドウWToolStripMenuItem.Checked, PanelEnglish.Top, IntFullClientHeight))
         PlKeepControlOptions()
     End Sub
 
