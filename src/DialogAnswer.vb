@@ -53,12 +53,12 @@ Public Class DialogAnswer
             End If
             If frmMain.StrBufferCorrectAnswer <> "" Then
                 Dim _Len As Integer = Len(frmMain.StrBufferCorrectAnswer)
-                If _Len = IntCountCorrectAnswer Then
-                    ' When the buffer holds exactly IntCountCorrectAnswer characters the last one
-                    ' is dropped before display, e.g. "ABCDE" with a count of 5 shows "ABCD".
-                    frmMain.StrBufferCorrectAnswer = Mid(frmMain.StrBufferCorrectAnswer, 1, _Len - 1)
+                If frmMain.TimerPlayingCw.Enabled Then
+                    ' The token still sounding (StrCorrectAnswer, last in the buffer) is dropped
+                    ' before display; TimerPlayingCw adds it to the list when it ends.
+                    frmMain.StrBufferCorrectAnswer = Mid(frmMain.StrBufferCorrectAnswer, 1, _Len - Len(StrCorrectAnswer))
                     RichTextBoxAnswer.Text = frmMain.StrBufferCorrectAnswer
-                ElseIf _Len < IntCountCorrectAnswer Then
+                Else
                     RichTextBoxAnswer.Text = frmMain.StrBufferCorrectAnswer
                 End If
                 ' The buffer and its counter are cleared together so the next opening starts from
