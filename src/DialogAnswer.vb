@@ -104,8 +104,7 @@ Public Class DialogAnswer
         ElseIf frmMain.RadioButtonMogishiken.Checked = True Then
         End If
         frmMain.NumericUpDownToneFreq.Enabled = False
-        frmMain.PanelEnglish.Enabled = Not BlOptionSelectedEnglishCw
-        frmMain.PanelJapanese.Enabled = BlOptionSelectedEnglishCw
+        If BlOptionSelectedEnglishCw Then frmMain.PanelEnglish.Enabled = False Else frmMain.PanelJapanese.Enabled = False
         LabelAnswer.Text = ""
         RichTextBoxAnswer.Text = ""
     End Sub

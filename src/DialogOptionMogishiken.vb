@@ -106,10 +106,10 @@ Public Class DialogOptionMogishiken
                             Exit Select
                         End If
                     End If
-                ElseIf OK_Button.Text = "OK" And ButtonSaveOptions.Enabled = True And strFilePath = Nothing Then
+                ElseIf OK_Button.Text = "OK" And ButtonSaveOptions.Enabled = True And RichTextBoxEditText.Left = -20000 Then
                     ' With the "OK" caption, options are saved only when something changed: every
-                    ' edit handler enables ButtonSaveOptions, and saving disables it again. A new
-                    ' file waiting in the editor is registered below first; closing saves it.
+                    ' edit handler enables ButtonSaveOptions, and saving disables it again. While the
+                    ' editor shows a new file, it is registered below first; closing saves it.
                     PvSaveOptions()
                 End If
                 ' An enabled button with the "保存・登録" caption means a newly created file is still
@@ -197,7 +197,7 @@ Public Class DialogOptionMogishiken
                             Exit Select
                         End If
                     End If
-                ElseIf OK_Button.Text = "OK" And ButtonSaveOptions.Enabled = True And strFilePath = Nothing Then
+                ElseIf OK_Button.Text = "OK" And ButtonSaveOptions.Enabled = True And RichTextBoxEditText.Left = -20000 Then
                     PvSaveOptions()
                 End If
                 If ButtonSaveOptions.Text = "保存・登録" And ButtonSaveOptions.Enabled = True Then
