@@ -51,7 +51,8 @@ Public Class SlipTests
         main = Restart()
         Assert.Equal(chosen, If(english, main.PanelEnglish, main.PanelJapanese).Controls.OfType(Of CheckBox)().Where(Function(b) b.Checked).Select(Function(b) CInt(b.Tag)))
         Assert.Equal({"COM3", "COM4"}, {Forms.DialogOption.ComboBoxA1aCom.Text, Forms.DialogOption.ComboBoxF2aCom.Text})
-        ' The 欧文/和文 switch loads the set again, as here.
+        ' The 欧文/和文 switch loads the set again as here; through the menu, TimerUserChoseLetters
+        ' recounts the panel while the tone files are made and would hide the count.
         If english Then PlLoadAllOptions(False, 1) Else PlLoadJapaneseAllOptions(False, 1)
         Assert.Equal(2, If(english, IntCountUserChoseLetters, IntCountUserChoseJpLetters))
     End Sub
