@@ -441,8 +441,7 @@ Public Class frmMain
         ButtonStart.Enabled = False
         ButtonStop.Enabled = True
         NumericUpDownToneFreq.Enabled = False
-        PanelEnglish.Enabled = False
-        PanelJapanese.Enabled = False
+        If BlOptionSelectedEnglishCw Then PanelEnglish.Enabled = False Else PanelJapanese.Enabled = False
     End Sub
 
     ''' <summary>Starts 聞き流し sending, unless a token is already on its way.</summary>

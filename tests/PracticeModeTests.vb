@@ -266,5 +266,8 @@ Public Class PracticeModeTests
         Assert.Empty(played)
         Assert.Equal(shown, main.LabelAnswer.Text)
         Assert.Equal("0", main.LabelSeikaisuu.Text)
+        ' Only the panel in use was locked: the other set's panel is usable after a switch.
+        main.和文JToolStripMenuItem.PerformClick()
+        Assert.True(main.PanelJapanese.Enabled)
     End Sub
 End Class
