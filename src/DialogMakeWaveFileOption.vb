@@ -21,7 +21,8 @@ Public Class DialogMakeWaveFileOption
 
     ''' <summary>
     ''' This puts the main window's controls back so a new run can start: the mode selectors, menu,
-    ''' Start and Pass are enabled, and Stop is disabled.
+    ''' Start and Pass are enabled, and Stop is disabled. The WAVE flags and counters are cleared, and
+    ''' DialogOptionMogishiken's OK gets its "OK" back.
     ''' </summary>
     Sub PvAbortMakeWaveFiles()
 
@@ -38,6 +39,15 @@ Public Class DialogMakeWaveFileOption
         frmMain.ButtonStart.Enabled = True
         frmMain.ButtonStop.Enabled = False
         frmMain.ButtonPass.Enabled = True
+        BlMakeMogishikenWaveFile = False
+        BlMakeMogishikenMultiWaveFile = False
+        BlMakeJapaneseMogishikenWaveFile = False
+        BlMakeJapaneseMogishikenMultiWaveFile = False
+        IntCountMakingWave = 0
+        IntCountTotalMakeWave = 0
+        IntCountMakingJapaneseWave = 0
+        IntCountTotalMakeJapaneseWave = 0
+        DialogOptionMogishiken.OK_Button.Text = "OK"
 
     End Sub
 
@@ -99,6 +109,8 @@ Public Class DialogMakeWaveFileOption
 
                 DialogOptionMogishiken.OK_Button.Text = "作成"
                 DialogOptionMogishiken.ShowDialog()
+                ' Closed with no file made (No, or no checked text), the run ends here as well.
+                PvAbortMakeWaveFiles()
 
             End If
         ElseIf Module_Ton2Dokushu.BlOptionSelectedEnglishCw = True Then
@@ -143,6 +155,8 @@ Public Class DialogMakeWaveFileOption
 
                 DialogOptionMogishiken.OK_Button.Text = "作成"
                 DialogOptionMogishiken.ShowDialog()
+                ' Closed with no file made (No, or no checked text), the run ends here as well.
+                PvAbortMakeWaveFiles()
 
             End If
 
@@ -669,15 +683,6 @@ frmMain.NumericUpDownMogishikenJushin.Value > 15 Then
         ' Mode 1 is followed by mode 2 when texts are wanted too; the run ends after the last.
         If intMode = 2 Or PvIntCountText = 0 Or BlAbortMakeWaveFiles Then
             PvAbortMakeWaveFiles()
-            BlMakeMogishikenWaveFile = False
-            BlMakeMogishikenMultiWaveFile = False
-            BlMakeJapaneseMogishikenWaveFile = False
-            BlMakeJapaneseMogishikenMultiWaveFile = False
-            IntCountMakingWave = 0
-            IntCountTotalMakeWave = 0
-            IntCountMakingJapaneseWave = 0
-            IntCountTotalMakeJapaneseWave = 0
-            DialogOptionMogishiken.OK_Button.Text = "OK"
         End If
     End Sub
 End Class

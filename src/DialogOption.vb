@@ -11,7 +11,7 @@ Public Class DialogOption
 
     Private Function PvReadValues() As Object()
         Return New Object() {TrackBarSoundQuality.Value, TrackBarSoundVolume.Value, NumericUpDownLowerBound.Value, NumericUpDownUpperBound.Value, _
-            NumericUpDownCwPlayTimes.Value, NumericUpDownCwSpace.Value, ComboBoxA1aCom.Text, ComboBoxF2aCom.Text, RadioButtonSelfSelect.Checked}
+            NumericUpDownCwPlayTimes.Value, NumericUpDownCwSpace.Value, ComboBoxA1aCom.SelectedItem, ComboBoxF2aCom.SelectedItem, RadioButtonSelfSelect.Checked}
     End Function
 
     Private Sub DialogOption_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
@@ -39,8 +39,8 @@ Public Class DialogOption
         NumericUpDownUpperBound.Value = PvValues(3)
         NumericUpDownCwPlayTimes.Value = PvValues(4)
         NumericUpDownCwSpace.Value = PvValues(5)
-        ComboBoxA1aCom.Text = PvValues(6)
-        ComboBoxF2aCom.Text = PvValues(7)
+        ComboBoxA1aCom.SelectedItem = PvValues(6)
+        ComboBoxF2aCom.SelectedItem = PvValues(7)
         RadioButtonSelfSelect.Checked = PvValues(8)
         RadioButtonRandomText.Checked = Not PvValues(8)
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
