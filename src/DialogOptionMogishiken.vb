@@ -268,12 +268,13 @@ Public Class DialogOptionMogishiken
                 Try
                     RichTextBoxEditText.Text = ""
                     ' OpenFileDialogTextFile has CheckFileExists off. A typed name for a file that
-                    ' does not exist therefore gets here and raises FileNotFoundException, which
-                    ' leads to the create-new prompt below.
+                    ' does not exist therefore gets here and raises FileNotFoundException (Mono's
+                    ' RichTextBox wraps it in an IOException), which leads to the create-new prompt
+                    ' below.
                     RichTextBoxEditText.LoadFile(OpenFileDialogTextFile.FileName, RichTextBoxStreamType.PlainText)
                     PanelCheckedListBox.Left = -20000
                     RichTextBoxEditText.Left = 14
-                Catch ex As System.IO.FileNotFoundException
+                Catch ex As System.IO.IOException When Not System.IO.File.Exists(OpenFileDialogTextFile.FileName)
                     Dim resutlTest As MsgBoxResult = MsgBox("ファイルが見つかりません。新規作成しますか？", MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "確認")
                     If resutlTest = MsgBoxResult.Yes Then
                         RichTextBoxEditText.Text = ""
@@ -364,7 +365,7 @@ Public Class DialogOptionMogishiken
                     RichTextBoxEditText.LoadFile(OpenFileDialogTextFile.FileName, RichTextBoxStreamType.PlainText)
                     PanelCheckedListBox.Left = -20000
                     RichTextBoxEditText.Left = 14
-                Catch ex As System.IO.FileNotFoundException
+                Catch ex As System.IO.IOException When Not System.IO.File.Exists(OpenFileDialogTextFile.FileName)
                     Dim resutlTest As MsgBoxResult = MsgBox("ファイルが見つかりません。新規作成しますか？", MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "確認")
                     If resutlTest = MsgBoxResult.Yes Then
                         RichTextBoxEditText.Text = ""
@@ -466,9 +467,11 @@ Public Class DialogOptionMogishiken
     Private Sub DialogOptionMogishiken_FormClosing(ByVal sender As Object, _
     ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        ' When choosing at issue time (mode 2) while Start is disabled, nothing is saved on close.
-        ' Otherwise the radio choice is mirrored to DialogOption and the options are saved.
+        ' When choosing at issue time (mode 2) while Start is disabled, only the list of texts is
+        ' saved on close, so that texts registered or removed meanwhile are kept. Otherwise the
+        ' radio choice is mirrored to DialogOption and the options are saved.
         If If(BlOptionSelectedEnglishCw, IntOptionEnglishTextSelectMode, IntOptionJapaneseTextSelectMode) = 2 And (frmMain.ButtonStart.Enabled = False) Then
+            If BlOptionSelectedEnglishCw Then PlSaveAllOptions(3) Else PlSaveJapaneseAllOptions(3)
             ButtonCancelMogishiken.Enabled = False
             LabelInfoMogishiken.Visible = False
             TimerBlinkTask.Enabled = False

@@ -4466,7 +4466,9 @@ Partial Module Module_MakeToneFile
                     Add5Data(pshtTempToneToMakeFile, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dot)
                     pintLengthOfOne = UBound(pshtTempToneToMakeFile)
 
-                Case "(", "（"
+                ' The full-width brackets are left to the Cases further down, which give them
+                ' the Wabun codes when blWabun is set.
+                Case "("
                     pintLengthOfOne = UBound(Wav_Dash)
                     ReDim Preserve pshtTempToneToMakeFile(pintLengthOfOne)
                     For j = 1 To pintLengthOfOne
@@ -4475,7 +4477,7 @@ Partial Module Module_MakeToneFile
                     Add5Data(pshtTempToneToMakeFile, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot)
                     pintLengthOfOne = UBound(pshtTempToneToMakeFile)
 
-                Case ")", "）"
+                Case ")"
                     pintLengthOfOne = UBound(Wav_Dash)
                     ReDim Preserve pshtTempToneToMakeFile(pintLengthOfOne)
                     For j = 1 To pintLengthOfOne
@@ -5279,9 +5281,9 @@ Partial Module Module_MakeToneFile
                     For j = 1 To pintLengthOfOne
                         pshtTempToneToMakeFile(j) = Wav_Dash(j)
                     Next j
-                    ' With blWabun set, the six-element code is used. Otherwise the five-element
-                    ' code is used.
-                    If blWabun Then
+                    ' With blWabun set, "（" takes the six-element code of 始め括弧. Otherwise, and
+                    ' always for ル, the five-element code is used.
+                    If blWabun And InStr("るルﾙ", chrOne) = 0 Then
                         Add6Data(pshtTempToneToMakeFile, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot, Wav_Dash)
                     Else
                         Add5Data(pshtTempToneToMakeFile, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot)
@@ -5289,10 +5291,11 @@ Partial Module Module_MakeToneFile
                     pintLengthOfOne = UBound(pshtTempToneToMakeFile)
 
                 Case ")", "）"
-                    pintLengthOfOne = UBound(Wav_Dash)
+                    ' Wabun 終わり括弧 starts with a dot: ・－・・－・.
+                    pintLengthOfOne = UBound(If(blWabun, Wav_Dot, Wav_Dash))
                     ReDim Preserve pshtTempToneToMakeFile(pintLengthOfOne)
                     For j = 1 To pintLengthOfOne
-                        pshtTempToneToMakeFile(j) = Wav_Dash(j)
+                        pshtTempToneToMakeFile(j) = If(blWabun, Wav_Dot, Wav_Dash)(j)
                     Next j
                     If blWabun Then
                         Add6Data(pshtTempToneToMakeFile, Wav_Dash, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dot)

@@ -4854,7 +4854,7 @@ Partial Module Module_Ton2Dokushu
                     ' Japanese end code, with one space before it after the Trim.
                     StrTempAdd = StrTempAdd + StrTemp + " [ﾗﾀ]"
 
-                    Call PlMakeWaveFileTotalSound(strPath, StrTempAdd, IntDot, intToneFreq, Module_Ton2Dokushu.LngSampling, False)
+                    Call PlMakeWaveFileTotalSound(strPath, StrTempAdd, IntDot, intToneFreq, Module_Ton2Dokushu.LngSampling, True)
 
                     IntNumberTemp = Len(strPath)
                     strPath = Left(strPath, IntNumberTemp - 3)
@@ -4903,7 +4903,7 @@ Partial Module Module_Ton2Dokushu
                     StrTemp = Trim(StrTemp)
                     StrTempAdd = StrTempAdd + StrTemp + " [ﾗﾀ]"
 
-                    Call PlMakeWaveFileTotalSound(strPath, StrTempAdd, IntDot, intToneFreq, Module_Ton2Dokushu.LngSampling, False)
+                    Call PlMakeWaveFileTotalSound(strPath, StrTempAdd, IntDot, intToneFreq, Module_Ton2Dokushu.LngSampling, True)
 
                     IntNumberTemp = Len(strPath)
                     strPath = Left(strPath, IntNumberTemp - 3)
@@ -4944,7 +4944,7 @@ Partial Module Module_Ton2Dokushu
                     StrTemp = Trim(StrTemp)
                     StrTempAdd = StrTempAdd + StrTemp + " [ﾗﾀ]"
 
-                    Call PlMakeWaveFileTotalSound(strPath, StrTempAdd, IntDot, intToneFreq, Module_Ton2Dokushu.LngSampling, False)
+                    Call PlMakeWaveFileTotalSound(strPath, StrTempAdd, IntDot, intToneFreq, Module_Ton2Dokushu.LngSampling, True)
 
                     IntNumberTemp = Len(strPath)
                     strPath = Left(strPath, IntNumberTemp - 3)
@@ -4979,7 +4979,7 @@ Partial Module Module_Ton2Dokushu
                         End If
 
                         StrTempAdd = StrTemp
-                        Call PlMakeWaveFileTotalSound(strPath, StrTempAdd, IntDot, intToneFreq, Module_Ton2Dokushu.LngSampling, False)
+                        Call PlMakeWaveFileTotalSound(strPath, StrTempAdd, IntDot, intToneFreq, Module_Ton2Dokushu.LngSampling, True)
 
                         IntNumberTemp = Len(strPath)
                         strPath = Left(strPath, IntNumberTemp - 3)

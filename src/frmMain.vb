@@ -244,15 +244,18 @@ Public Class frmMain
         BlOptionSelectedEnglishCw = blEnglish
         PlEnglishJapaneseFormItemsChange(blEnglish, False)
         BlLoadingOptions = True
+        DialogOptionMogishiken.CheckedListBoxText.Items.Clear()
         If blEnglish Then
             DialogOption.CheckedListBoxGijiEibun.Items.Clear()
             PlLoadAllOptions(False, 1)
             PlLoadAllOptions(False, 2)
+            PlLoadAllOptions(False, 3)
             PlButtonOnOff(StrOptionRange)
         Else
             DialogOption.CheckedListBoxGijiWabun.Items.Clear()
             PlLoadJapaneseAllOptions(False, 1)
             PlLoadJapaneseAllOptions(False, 2)
+            PlLoadJapaneseAllOptions(False, 3)
             PlButtonOnOff(StrJpOptionRange)
         End If
         BlLoadingOptions = False
@@ -678,13 +681,15 @@ Public Class frmMain
         If _buffer IsNot Nothing AndAlso _buffer.Status.Playing Then Exit Sub
         If IntCountStrMogiLen = 0 Then
             If StrAnswerMogi = "" Then StrAnswerMogi = PlMakeMogishiken(NumericUpDownSpeed.Value, NumericUpDownToneFreq.Value, 3, NumericUpDownMogishikenJushin.Value, PlRange())
-            StrPlayingCw = Split(StrAnswerMogi, " ")
+            ' The empty slot after the last word keeps the index inside the queue while the last
+            ' word sounds, so that 出題中止 has a place for its "ABORT" then too.
+            StrPlayingCw = Split(StrAnswerMogi & " ", " ")
             IntCountStrMogiLen = Len(StrAnswerMogi)
             IntCountPlayingCw2 = 0
         End If
-        If FlagStopButton_On OrElse IntCountPlayingCw2 > UBound(StrPlayingCw) OrElse StrPlayingCw(IntCountPlayingCw2) = "ABORT" Then
+        If FlagStopButton_On OrElse IntCountPlayingCw2 = UBound(StrPlayingCw) OrElse StrPlayingCw(IntCountPlayingCw2) = "ABORT" Then
             TimerPlayingMogishiken.Enabled = False
-            If Not FlagStopButton_On And IntCountPlayingCw2 > UBound(StrPlayingCw) Then DialogAnswer.Show()
+            If Not FlagStopButton_On And StrPlayingCw(IntCountPlayingCw2) <> "ABORT" Then DialogAnswer.Show()
             Exit Sub
         End If
         PlMakeWaveFileTotalSound(StrWaveFilePath, StrPlayingCw(IntCountPlayingCw2) & " ", IntDot, NumericUpDownToneFreq.Value, LngSampling, Not BlOptionSelectedEnglishCw)
