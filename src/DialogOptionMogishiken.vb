@@ -106,7 +106,7 @@ Public Class DialogOptionMogishiken
                             Exit Select
                         End If
                     End If
-                ElseIf OK_Button.Text = "OK" And ButtonSaveOptions.Enabled = True And RichTextBoxEditText.Left = -20000 Then
+                ElseIf OK_Button.Text = "OK" And ButtonSaveOptions.Enabled = True And RichTextBoxEditText.Left < 0 Then
                     ' With the "OK" caption, options are saved only when something changed: every
                     ' edit handler enables ButtonSaveOptions, and saving disables it again. While the
                     ' editor shows a new file, it is registered below first; closing saves it.
@@ -197,7 +197,7 @@ Public Class DialogOptionMogishiken
                             Exit Select
                         End If
                     End If
-                ElseIf OK_Button.Text = "OK" And ButtonSaveOptions.Enabled = True And RichTextBoxEditText.Left = -20000 Then
+                ElseIf OK_Button.Text = "OK" And ButtonSaveOptions.Enabled = True And RichTextBoxEditText.Left < 0 Then
                     PvSaveOptions()
                 End If
                 If ButtonSaveOptions.Text = "保存・登録" And ButtonSaveOptions.Enabled = True Then
@@ -467,11 +467,9 @@ Public Class DialogOptionMogishiken
     Private Sub DialogOptionMogishiken_FormClosing(ByVal sender As Object, _
     ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        ' When choosing at issue time (mode 2) while Start is disabled, only the list of texts is
-        ' saved on close, so that texts registered or removed meanwhile are kept. Otherwise the
-        ' radio choice is mirrored to DialogOption and the options are saved.
+        ' When choosing at issue time (mode 2) while Start is disabled, nothing is saved on close.
+        ' Otherwise the radio choice is mirrored to DialogOption and the options are saved.
         If If(BlOptionSelectedEnglishCw, IntOptionEnglishTextSelectMode, IntOptionJapaneseTextSelectMode) = 2 And (frmMain.ButtonStart.Enabled = False) Then
-            If BlOptionSelectedEnglishCw Then PlSaveAllOptions(3) Else PlSaveJapaneseAllOptions(3)
             ButtonCancelMogishiken.Enabled = False
             LabelInfoMogishiken.Visible = False
             TimerBlinkTask.Enabled = False
@@ -1049,6 +1047,8 @@ Public Class DialogOptionMogishiken
                     TimerBlinkTask.Enabled = True
                 End If
         End Select
+        ' A removal is a change that OK saves.
+        ButtonSaveOptions.Enabled = True
 
 
     End Sub
@@ -1197,6 +1197,8 @@ Public Class DialogOptionMogishiken
                     End Select
                 End If
         End Select
+        ' A removal is a change that OK saves.
+        ButtonSaveOptions.Enabled = True
     End Sub
 
     ''' <summary>

@@ -590,6 +590,7 @@ Public Class frmMain
     ''' </summary>
     Private Sub PlStartMogishiken()
         Dim intMenu As Integer = ComboBoxMogishikenMenu.SelectedIndex
+        BlAbortMakeWaveFiles = False
         If intMenu = 3 And If(BlOptionSelectedEnglishCw, IntOptionEnglishTextSelectMode, IntOptionJapaneseTextSelectMode) = 2 Then
             ButtonStart.Enabled = False
             DialogOptionMogishiken.ShowDialog()
@@ -616,7 +617,6 @@ Public Class frmMain
         LabelSeikaisuu.Text = "0"
         IntCountStartEnd = 0
         PanelEnglish.Enabled = False
-        BlAbortMakeWaveFiles = False
         StrAnswerMogi = PlMakeMogishiken(NumericUpDownSpeed.Value, NumericUpDownToneFreq.Value, intMenu, NumericUpDownMogishikenJushin.Value, PlRange())
         IntCountStrMogiLen = 0
         TimerPlayingMogishiken.Enabled = True
@@ -707,6 +707,7 @@ Public Class frmMain
     Private Sub WAVEファイル作成VToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles WAVEファイル作成VToolStripMenuItem.Click
         If Not ButtonStart.Enabled Then Exit Sub
         Dim intMenu As Integer = ComboBoxMogishikenMenu.SelectedIndex
+        BlAbortMakeWaveFiles = False
         If intMenu = 3 Then
             BlMakeMogishikenWaveFile = BlOptionSelectedEnglishCw
             BlMakeJapaneseMogishikenWaveFile = Not BlOptionSelectedEnglishCw
@@ -721,7 +722,6 @@ Public Class frmMain
         If intMenu = 2 AndAlso Not PlLoadExamWords() Then Exit Sub
         If SaveFileDialogWave.ShowDialog() <> DialogResult.OK Then Exit Sub
         FlagStopButton_On = False
-        BlAbortMakeWaveFiles = False
         ToolStripStatusLabelMain.Visible = True
         ToolStripStatusLabelMain.Text = "WAVEファイル作成中..."
         PlMakeWaveMogishiken(SaveFileDialogWave.FileName, NumericUpDownSpeed.Value, NumericUpDownToneFreq.Value, intMenu, NumericUpDownMogishikenJushin.Value, PlRange())

@@ -229,6 +229,7 @@ Public Class MogishikenTests
     <Fact>
     Public Sub ATextClickedInTheListPlaysAsAnExam()
         Dim main = StartIn(True, 190, {Tuple.Create(WriteText("a.txt", "VVV"), True), Tuple.Create(WriteText("b.txt", "CQ DE JA1ABC K"), True)})
+        BlAbortMakeWaveFiles = True ' as an Esc in the WAVE dialogs leaves it
         Dim answer As String = Nothing
         InTheTextList(main, True,
                       Sub(dialog)
@@ -326,6 +327,7 @@ Public Class MogishikenTests
         ' 和文 brackets and ル have codes of their own: （ －・－－・－, ） ・－・・－・, ル －・－－・.
         Dim text = If(english, "CQ DE JA1ABC K", "イロハ ル （ニホヘ")
         Dim main = StartIn(english, 190, {Tuple.Create(WriteText("a.txt", text, english), True)})
+        BlAbortMakeWaveFiles = True ' as an Esc in the WAVE dialogs leaves it
         Dim wav = Path.Combine(Dir, "text.wav")
         Using WhenOpen(AddressOf IsFileDialog, Sub(f) AnswerFileDialog(f, wav))
             InTheTextList(main, False,
