@@ -399,12 +399,12 @@ frmMain.NumericUpDownMogishikenJushin.Value > 15 Then
         PvIntCount5Moji = Convert. _
            ToInt32(NumericUpDown5Moji.Value)
 
-        ' A spin step raises the total by one, so going over the limit shows up as exactly
-        ' MAX_MAKE_FILES + 1. The count is stepped back by one. For example, 2+2+1+0 = 5, then
-        ' 5Moji goes to 3, the total is 6, and it returns to 2.
-        If PvIntCount5Moji + PvIntCountHuteicyou + If(BlOptionSelectedEnglishCw, PvIntCountGijieibun, PvIntCountGijiwabun) + PvIntCountText = MAX_MAKE_FILES + 1 Then
+        ' A spin step or a count typed in can take the total over the limit. The count is set
+        ' back to what the others leave. For example, 2+2+1+0 = 5, then 5Moji goes to 3 (or 5),
+        ' the total is 6 (or 8), and it returns to 2.
+        If PvIntCount5Moji + PvIntCountHuteicyou + If(BlOptionSelectedEnglishCw, PvIntCountGijieibun, PvIntCountGijiwabun) + PvIntCountText > MAX_MAKE_FILES Then
             MsgBox("最大作成ファイル数の制限に達しました。", MsgBoxStyle.Exclamation, "確認")
-            PvIntCount5Moji -= 1
+            PvIntCount5Moji = MAX_MAKE_FILES - PvIntCountHuteicyou - If(BlOptionSelectedEnglishCw, PvIntCountGijieibun, PvIntCountGijiwabun) - PvIntCountText
             ' Setting Value raises ValueChanged again. That nested call sees a total of 5 and sets
             ' the button states.
             NumericUpDown5Moji.Value = PvIntCount5Moji
@@ -426,9 +426,9 @@ frmMain.NumericUpDownMogishikenJushin.Value > 15 Then
 
         PvIntCountHuteicyou = Convert.ToInt32(NumericUpDownHuteichou.Value)
 
-        If PvIntCount5Moji + PvIntCountHuteicyou + If(BlOptionSelectedEnglishCw, PvIntCountGijieibun, PvIntCountGijiwabun) + PvIntCountText = MAX_MAKE_FILES + 1 Then
+        If PvIntCount5Moji + PvIntCountHuteicyou + If(BlOptionSelectedEnglishCw, PvIntCountGijieibun, PvIntCountGijiwabun) + PvIntCountText > MAX_MAKE_FILES Then
             MsgBox("最大作成ファイル数の制限に達しました。", MsgBoxStyle.Exclamation, "確認")
-            PvIntCountHuteicyou -= 1
+            PvIntCountHuteicyou = MAX_MAKE_FILES - PvIntCount5Moji - If(BlOptionSelectedEnglishCw, PvIntCountGijieibun, PvIntCountGijiwabun) - PvIntCountText
             NumericUpDownHuteichou.Value = PvIntCountHuteicyou
         End If
 
@@ -463,9 +463,9 @@ frmMain.NumericUpDownMogishikenJushin.Value > 15 Then
 
             PvIntCountGijiwabun = Convert.ToInt32(NumericUpDownGijiEibun.Value)
 
-            If (PvIntCount5Moji + PvIntCountHuteicyou + PvIntCountGijiwabun + PvIntCountText) = MAX_MAKE_FILES + 1 Then
+            If (PvIntCount5Moji + PvIntCountHuteicyou + PvIntCountGijiwabun + PvIntCountText) > MAX_MAKE_FILES Then
                 MsgBox("最大作成ファイル数の制限に達しました。", MsgBoxStyle.Exclamation, "確認")
-                PvIntCountGijiwabun -= 1
+                PvIntCountGijiwabun = MAX_MAKE_FILES - PvIntCount5Moji - PvIntCountHuteicyou - PvIntCountText
                 NumericUpDownGijiEibun.Value = PvIntCountGijiwabun
             End If
 
@@ -484,9 +484,9 @@ frmMain.NumericUpDownMogishikenJushin.Value > 15 Then
 
             PvIntCountGijieibun = Convert.ToInt32(NumericUpDownGijiEibun.Value)
 
-            If (PvIntCount5Moji + PvIntCountHuteicyou + PvIntCountGijieibun + PvIntCountText) = MAX_MAKE_FILES + 1 Then
+            If (PvIntCount5Moji + PvIntCountHuteicyou + PvIntCountGijieibun + PvIntCountText) > MAX_MAKE_FILES Then
                 MsgBox("最大作成ファイル数の制限に達しました。", MsgBoxStyle.Exclamation, "確認")
-                PvIntCountGijieibun -= 1
+                PvIntCountGijieibun = MAX_MAKE_FILES - PvIntCount5Moji - PvIntCountHuteicyou - PvIntCountText
                 NumericUpDownGijiEibun.Value = PvIntCountGijieibun
             End If
 

@@ -145,11 +145,12 @@ Public Class DialogOptionMogishiken
                     StrOptionMogishikenEnglishTextModeLoadName(intTotal - 1) = strFileName
                     BlOptionMogishikenEnglishTextModeLoadChecked(intTotal - 1) = blFileChecked
                     ButtonSaveOptions.Enabled = False
+                    ButtonSaveOptions.Text = "設定保存"
                     RichTextBoxEditText.Left = -20000
                     PanelCheckedListBox.Left = 10
-                    ' Clearing the pending path and name, after the button was disabled above,
-                    ' keeps a later OK or save click from registering the same file again. The
-                    ' caption itself stays "保存・登録".
+                    ' Clearing the pending path and name, after the button was disabled and given
+                    ' its "設定保存" caption back above, keeps a later OK or save click from
+                    ' registering the same file again.
                     strFilePath = Nothing
                     strFileName = Nothing
                 End If
@@ -224,6 +225,7 @@ Public Class DialogOptionMogishiken
                     StrOptionMogishikenJapaneseTextModeLoadName(intTotal - 1) = strFileName
                     BlOptionMogishikenJapaneseTextModeLoadChecked(intTotal - 1) = blFileChecked
                     ButtonSaveOptions.Enabled = False
+                    ButtonSaveOptions.Text = "設定保存"
                     RichTextBoxEditText.Left = -20000
                     PanelCheckedListBox.Left = 10
                     strFilePath = Nothing
@@ -681,6 +683,8 @@ Public Class DialogOptionMogishiken
     ''' caption, which ButtonCancelMogishiken_Click reverses.
     ''' </summary>
     Private Sub CheckedListBoxText_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckedListBoxText.Click
+        ' A click below the rows, with no row selected, is no file click.
+        If CheckedListBoxText.SelectedIndex = -1 Then Exit Sub
         Select Case BlOptionSelectedEnglishCw
             Case True
                 If LabelInfoMogishiken.Text = "下のリストから出題したいファイルを選択（クリック）して下さい。" And (ButtonCancelMogishiken.Text = "出題キャンセル") And RadioButtonSelfSelect.Checked = True Then
@@ -719,6 +723,17 @@ Public Class DialogOptionMogishiken
                         resulttest = MsgBox("登録したファイルが見つかりません。登録を削除してください。", MsgBoxStyle.Critical Or MsgBoxStyle.OkCancel, "確認")
                         Select Case resulttest
                             Case MsgBoxResult.Ok
+                                ' The entry leaves the arrays with its list item, as in
+                                ' ButtonRemoveOne_Click.
+                                Dim intC As Integer
+                                For intC = selepath To CheckedListBoxText.Items.Count - 2
+                                    StrOptionMogishikenEnglishTextModeLoadName(intC) = StrOptionMogishikenEnglishTextModeLoadName(intC + 1)
+                                    StrOptionMogishikenEnglishTextModeLoadPath(intC) = StrOptionMogishikenEnglishTextModeLoadPath(intC + 1)
+                                    BlOptionMogishikenEnglishTextModeLoadChecked(intC) = BlOptionMogishikenEnglishTextModeLoadChecked(intC + 1)
+                                Next
+                                ReDim Preserve StrOptionMogishikenEnglishTextModeLoadName(CheckedListBoxText.Items.Count - 2)
+                                ReDim Preserve StrOptionMogishikenEnglishTextModeLoadPath(CheckedListBoxText.Items.Count - 2)
+                                ReDim Preserve BlOptionMogishikenEnglishTextModeLoadChecked(CheckedListBoxText.Items.Count - 2)
                                 CheckedListBoxText.Items.RemoveAt(selepath)
                                 PvSaveOptions()
                             Case MsgBoxResult.Cancel
@@ -764,6 +779,17 @@ Public Class DialogOptionMogishiken
                         resulttest = MsgBox("登録したファイルが見つかりません。登録を削除してください。", MsgBoxStyle.Critical Or MsgBoxStyle.OkCancel, "確認")
                         Select Case resulttest
                             Case MsgBoxResult.Ok
+                                ' The entry leaves the arrays with its list item, as in
+                                ' ButtonRemoveOne_Click.
+                                Dim intC As Integer
+                                For intC = selepath To CheckedListBoxText.Items.Count - 2
+                                    StrOptionMogishikenJapaneseTextModeLoadName(intC) = StrOptionMogishikenJapaneseTextModeLoadName(intC + 1)
+                                    StrOptionMogishikenJapaneseTextModeLoadPath(intC) = StrOptionMogishikenJapaneseTextModeLoadPath(intC + 1)
+                                    BlOptionMogishikenJapaneseTextModeLoadChecked(intC) = BlOptionMogishikenJapaneseTextModeLoadChecked(intC + 1)
+                                Next
+                                ReDim Preserve StrOptionMogishikenJapaneseTextModeLoadName(CheckedListBoxText.Items.Count - 2)
+                                ReDim Preserve StrOptionMogishikenJapaneseTextModeLoadPath(CheckedListBoxText.Items.Count - 2)
+                                ReDim Preserve BlOptionMogishikenJapaneseTextModeLoadChecked(CheckedListBoxText.Items.Count - 2)
                                 CheckedListBoxText.Items.RemoveAt(selepath)
                                 PvSaveOptions()
                             Case MsgBoxResult.Cancel
@@ -834,12 +860,18 @@ Public Class DialogOptionMogishiken
                 ElseIf (frmMain.ButtonStart.Enabled = False) And (BlMakeMogishikenWaveFile = True) And (BlMakeMogishikenMultiWaveFile = False) Then
                     Dim intIndex As Integer = CheckedListBoxText.SelectedIndex
                     Dim strFileForMakeWave() As String
-                    strFileForMakeWave = System.IO.File.ReadAllLines(StrOptionMogishikenEnglishTextModeLoadPath(intIndex))
+                    If intIndex = -1 Then Exit Sub
+                    Try
+                        strFileForMakeWave = System.IO.File.ReadAllLines(StrOptionMogishikenEnglishTextModeLoadPath(intIndex))
+                    Catch ex As System.IO.FileNotFoundException
+                        MsgBox("登録したファイルが見つかりません。登録を削除してください。", MsgBoxStyle.Critical, "確認")
+                        Exit Sub
+                    End Try
                     Dim intFileLine As Integer = UBound(strFileForMakeWave)
                     ' In Visual Basic a string compared with Nothing is also equal to "". A file
-                    ' whose first line is blank is therefore treated like unreadable content, and
-                    ' the main window controls are restored.
-                    If strFileForMakeWave(0) = Nothing Then
+                    ' with no line, or whose first line is blank, is therefore treated like
+                    ' unreadable content, and the main window controls are restored.
+                    If intFileLine = -1 OrElse strFileForMakeWave(0) = Nothing Then
                         frmMain.TimerPlayingMogishiken.Enabled = False
                         MsgBox("ファイル:" & StrOptionMogishikenEnglishTextModeLoadPath(intIndex) & "の中身が空、または読めません。", MsgBoxStyle.Critical, "エラー")
                         frmMain.RadioButtonHugoulkakunin.Enabled = True
@@ -935,9 +967,15 @@ Public Class DialogOptionMogishiken
                     Dim strFileForMakeWave() As String
                     ' Japanese files are read as Shift_JIS, while the English branch reads with
                     ' the default encoding.
-                    strFileForMakeWave = System.IO.File.ReadAllLines(StrOptionMogishikenJapaneseTextModeLoadPath(intIndex), System.Text.Encoding.GetEncoding("shift_jis"))
+                    If intIndex = -1 Then Exit Sub
+                    Try
+                        strFileForMakeWave = System.IO.File.ReadAllLines(StrOptionMogishikenJapaneseTextModeLoadPath(intIndex), System.Text.Encoding.GetEncoding("shift_jis"))
+                    Catch ex As System.IO.FileNotFoundException
+                        MsgBox("登録したファイルが見つかりません。登録を削除してください。", MsgBoxStyle.Critical, "確認")
+                        Exit Sub
+                    End Try
                     Dim intFileLine As Integer = UBound(strFileForMakeWave)
-                    If strFileForMakeWave(0) = Nothing Then
+                    If intFileLine = -1 OrElse strFileForMakeWave(0) = Nothing Then
                         frmMain.TimerPlayingMogishiken.Enabled = False
                         MsgBox("ファイル:" & StrOptionMogishikenJapaneseTextModeLoadPath(intIndex) & "の中身が空、または読めません。", MsgBoxStyle.Critical, "エラー")
                         frmMain.RadioButtonHugoulkakunin.Enabled = True
@@ -1232,9 +1270,10 @@ Public Class DialogOptionMogishiken
                 StrOptionMogishikenEnglishTextModeLoadPath(intTotal - 1) = strFilePath
                 StrOptionMogishikenEnglishTextModeLoadName(intTotal - 1) = strFileName
                 BlOptionMogishikenEnglishTextModeLoadChecked(intTotal - 1) = blFileChecked
-                ' Disabling the button, not changing the caption, is what stops OK from
-                ' registering this file a second time.
+                ' Disabling the button and giving back the "設定保存" caption stop OK and a later
+                ' click from registering this file a second time.
                 ButtonSaveOptions.Enabled = False
+                ButtonSaveOptions.Text = "設定保存"
                 RichTextBoxEditText.Left = -20000
                 PanelCheckedListBox.Left = 10
                 strFilePath = Nothing
@@ -1265,6 +1304,7 @@ Public Class DialogOptionMogishiken
                 StrOptionMogishikenJapaneseTextModeLoadName(intTotal - 1) = strFileName
                 BlOptionMogishikenJapaneseTextModeLoadChecked(intTotal - 1) = blFileChecked
                 ButtonSaveOptions.Enabled = False
+                ButtonSaveOptions.Text = "設定保存"
                 RichTextBoxEditText.Left = -20000
                 PanelCheckedListBox.Left = 10
                 strFilePath = Nothing

@@ -8,7 +8,7 @@ Imports System.IO
 Imports System.Runtime.InteropServices
 Partial Module Module_MakeToneFile
     'サウンドファイル再生用
-    Public Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Public Declare Function timeGetTime Lib "winmm.dll" () As Integer
     Public Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (ByVal pszSound As String, ByVal hmod As Long, ByVal fdwSound As Long) As Long
     Public Const SND_ASYNC = &H1 ' play asynchronously
     Public Const SND_SYNC = &H0 ' play synchronously (default)
@@ -39,7 +39,7 @@ Partial Module Module_MakeToneFile
 
 #Region "Ampdb: amp in bit -> dB"
     Public Function Ampdb(ByVal Ampbit As Integer, ByVal LevRef As Integer) As Double
-        Ampdb = 20 * Math.Log(Ampbit / LevRef)
+        Ampdb = 20 * Math.Log10(Ampbit / LevRef)
     End Function
 #End Region
 
@@ -78,6 +78,10 @@ Partial Module Module_MakeToneFile
         Else
             Select Case flag
                 Case 1 'linear
+                    ' An edge longer than the tone (quality 1 or 2 at a fast speed) is cut to the
+                    ' tone's length, so that both ramps stay inside dat.
+                    riseTime = Math.Min(riseTime, UBound(dat) * 1000 / smpFreq)
+                    falltime = Math.Min(falltime, UBound(dat) * 1000 / smpFreq)
                     If riseTime <> 0 Then
                         For t = 0 To riseTime * smpFreq / 1000 - 1
                             ' The ramp length is riseTime * smpFreq / 1000 samples. For example, 8
@@ -88,8 +92,7 @@ Partial Module Module_MakeToneFile
                     End If
                     If falltime <> 0 Then
                         For t = UBound(dat) - falltime * smpFreq / 1000 To UBound(dat)
-                            ' The gain reaches 0 on the last sample. Both ramps must fit inside
-                            ' dat, so the tone must last at least as long as each edge.
+                            ' The gain reaches 0 on the last sample.
                             dat(t) = CShort(dat(t) * ((UBound(dat) - t) / (falltime * smpFreq / 1000)))
                         Next t
                     End If
@@ -298,7 +301,7 @@ Partial Module Module_MakeToneFile
     End Sub
 
 #Region "Gap: make silence"
-    Public Sub Gap(ByVal dat() As Integer, ByVal smpFreq As Long, ByVal dur As Double)
+    Public Sub Gap(ByRef dat() As Integer, ByVal smpFreq As Long, ByVal dur As Double)
         Dim t As Long
         ReDim dat(CInt(dur * smpFreq / 1000 - 1))
         For t = 0 To dur * smpFreq / 1000 - 1
@@ -346,6 +349,7 @@ Partial Module Module_MakeToneFile
             FileOpen(fN, FilePath, OpenMode.Binary, OpenAccess.Write)
             FilePut(fN, wHdr)
             FileClose(fN)
+            writeWavHeader = True
         Catch iExp As IO.IOException
             errMsg = iExp.Message
             MsgBox(errMsg, MsgBoxStyle.Critical, "エラー")
@@ -515,16 +519,14 @@ Partial Module Module_MakeToneFile
 
         ' The header must be written first. writeData then patches the two size fields that
         ' genWavHeader leaves at 0 and appends the samples.
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, iFilePath)
-        writeData(Wav_Dot, iFilePath)
+        If writeWavHeader(lngSampling, 1, SND_NOSTOP, iFilePath) Then writeData(Wav_Dot, iFilePath)
     End Sub
 
     Public Sub Make_Dash(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim iFilePath As String
         iFilePath = Application.StartupPath & "\Sound\dash.wav"
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, iFilePath)
-        writeData(Wav_Dash, iFilePath)
+        If writeWavHeader(lngSampling, 1, SND_NOSTOP, iFilePath) Then writeData(Wav_Dash, iFilePath)
     End Sub
 
     Public Sub Make_Dot2(ByVal Speed As Short, ByVal intFrequency As Integer, ByVal lngSampling As Long)

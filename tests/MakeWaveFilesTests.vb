@@ -266,21 +266,25 @@ Public Class MakeWaveFilesTests
     End Sub
 
     <Theory>
-    <InlineData("NumericUpDown5Moji")>
-    <InlineData("NumericUpDownHuteichou")>
-    <InlineData("NumericUpDownGijiEibun")>
-    <InlineData("CheckBoxText")>
-    Public Sub NoMoreThanFiveFilesAreAskedFor(last As String)
-        InDialog(Start(),
+    <InlineData("NumericUpDown5Moji", True)>
+    <InlineData("NumericUpDownHuteichou", True)>
+    <InlineData("NumericUpDownGijiEibun", True)>
+    <InlineData("CheckBoxText", True)>
+    <InlineData("NumericUpDownHuteichou", False)>
+    <InlineData("CheckBoxText", False)>
+    Public Sub NoMoreThanFiveFilesAreAskedFor(last As String, english As Boolean)
+        Dim main = Start()
+        If Not english Then main.和文JToolStripMenuItem.PerformClick()
+        InDialog(main,
             Sub(f)
                 Dim counts = {f.NumericUpDown5Moji, f.NumericUpDownHuteichou, f.NumericUpDownGijiEibun}
                 Dim others = counts.Where(Function(x) x.Name <> last).ToArray()
-                ' Five files asked for, then one more.
+                ' Five files asked for, then three more, as typed into a count.
                 others(0).Value = 2
                 others(1).Value = 2
                 If last = "CheckBoxText" Then others(2).Value = 1 Else f.CheckBoxText.Checked = True
                 Using w = WhenOpen(IsMsgBox("確認"), Sub(m) ClickButton(m, "OK"))
-                    If last = "CheckBoxText" Then f.CheckBoxText.Checked = True Else counts.Single(Function(x) x.Name = last).Value += 1
+                    If last = "CheckBoxText" Then f.CheckBoxText.Checked = True Else counts.Single(Function(x) x.Name = last).Value += 3
                     Assert.True(w.Fired)
                 End Using
                 Assert.Equal(5D, counts.Sum(Function(x) x.Value) + If(f.CheckBoxText.Checked, 1, 0))

@@ -244,6 +244,25 @@ Public Class MogishikenTests
     End Sub
 
     <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub ATextDeletedFromTheDiskAndClickedIsRemovedFromTheList(english As Boolean)
+        Dim a = WriteText("a.txt", "VVV", english)
+        Dim main = StartIn(english, 190, {Tuple.Create(a, True), Tuple.Create(WriteText("b.txt", "CQ", english), False)})
+        Dim listed() As String = Nothing
+        InTheTextList(main, True,
+                      Sub(dialog)
+                          File.Delete(a)
+                          Using WhenOpen(IsMsgBox("確認"), Sub(m) ClickButton(m, "OK"))
+                              ClickRow(dialog.CheckedListBoxText, 0)
+                          End Using
+                          listed = ListedTexts(english)
+                          dialog.OK_Button.PerformClick()
+                      End Sub)
+        Assert.Equal({"b.txt-", "b.txt-"}, listed)
+    End Sub
+
+    <Theory>
     <InlineData(1)>
     <InlineData(4)>
     Public Sub TheListsStopButtonEndsTheExamItStarted(wordsPlaying As Integer)
@@ -344,6 +363,22 @@ Public Class MogishikenTests
         Assert.True(main.ButtonStart.Enabled)
     End Sub
 
+    <Fact>
+    Public Sub AnEmptyTextDoubleClickedForAWaveFileIsReportedAndMakesNoFile()
+        Dim main = StartIn(True, 190, {Tuple.Create(WriteText("empty.txt", ""), True)})
+        Dim err As Exception = Nothing
+        Using box = WhenOpen(IsMsgBox("エラー"), Sub(m) ClickButton(m, "OK"))
+            InTheTextList(main, False,
+                          Sub(dialog)
+                              err = Record.Exception(Sub() ClickRow(dialog.CheckedListBoxText, 0, True))
+                              dialog.Close()
+                          End Sub)
+            Assert.True(box.Fired)
+        End Using
+        Assert.Null(err)
+        Assert.True(main.ButtonStart.Enabled)
+    End Sub
+
     '--------------------------------------------------------------------
     ' The text list's own jobs
     '--------------------------------------------------------------------
@@ -355,6 +390,7 @@ Public Class MogishikenTests
     Public Sub TextsRegisteredOrTypedInTheListAreKeptAfterARestart(english As Boolean, fromStart As Boolean)
         Dim existing = WriteText("old.txt", If(english, "CQ DE JA1ABC", "ホレ イロハ"), english)
         Dim typed = Path.Combine(Dir, "new.txt")
+        Dim again As Exception = Nothing
         Dim main = StartIn(english)
         InTheTextList(main, fromStart,
                       Sub(dialog)
@@ -363,8 +399,11 @@ Public Class MogishikenTests
                           dialog.RichTextBoxEditText.AppendText("VVV TEST")
                           dialog.ButtonSaveOptions.PerformClick()
                           dialog.CheckedListBoxText.SetItemChecked(0, False)
+                          ' The check makes the button usable again, now as 設定保存.
+                          again = Record.Exception(AddressOf dialog.ButtonSaveOptions.PerformClick)
                           dialog.OK_Button.PerformClick()
                       End Sub)
+        Assert.Null(again)
         RestartAfresh()
         Assert.Equal({"old.txt- new.txt+", "old.txt- new.txt+"}, ListedTexts(english))
         Assert.Equal("VVV TEST", File.ReadAllText(typed).Trim())

@@ -57,6 +57,10 @@ Public Class StartAndCloseTests
         Dim slow = CheckWave(Path.Combine(Dir, "Sound", "E.wav"))
         main.NumericUpDownSpeed.Value = 100
         Assert.True(CheckWave(Path.Combine(Dir, "Sound", "E.wav")) < slow / 2)
+        ' Quality 1 rises and falls in 55 ms, longer than a dot at speed 150 (40 ms).
+        Forms.DialogOption.TrackBarSoundQuality.Value = 1
+        main.NumericUpDownSpeed.Value = 150
+        CheckWave(Path.Combine(Dir, "Sound", "E.wav"))
     End Sub
 
     <Fact>
