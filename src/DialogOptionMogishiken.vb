@@ -540,6 +540,7 @@ Public Class DialogOptionMogishiken
                             ' The lines read are not kept. The read serves to check that each
                             ' registered file still exists.
                             strLoadFmFile = System.IO.File.ReadAllLines(StrOptionMogishikenJapaneseTextModeLoadPath(intCount))
+                        Catch ex As System.IO.DirectoryNotFoundException
                         Catch ex As System.IO.FileNotFoundException
                             Dim strSelectionItem As String = CheckedListBoxText.Text
                             If intCount = intTotal - 1 Then

@@ -89,7 +89,7 @@ Public Class SlipTests
     Public Sub OpeningTheListAfterRegisteredFilesWereDeletedShowsTheOthers(english As Boolean)
         Dim main = Start()
         If Not english Then main.和文JToolStripMenuItem.PerformClick()
-        Dim files = {"a.txt", "b.txt", "c.txt", "d.txt"}.Select(Function(n) Path.Combine(Dir, n)).ToArray()
+        Dim files = {"a.txt", "b.txt", "c.txt", "d.txt", Path.Combine("gone", "e.txt")}.Select(Function(n) Path.Combine(Dir, n)).ToArray()
         WriteTextList(If(english, "ton2kh_e3.ini", "ton2kh_j3.ini"), files)
         File.WriteAllText(files(2), "ABC")
         File.WriteAllText(files(3), "DEF")
@@ -101,7 +101,8 @@ Public Class SlipTests
                        End Sub)
             Forms.DialogOptionMogishiken.ShowDialog()
         End Using
-        Assert.Equal({"c.txt", "d.txt"}, shown)
+        ' A text whose folder is gone (a drive not plugged in) stays listed.
+        Assert.Equal({"c.txt", "d.txt", "e.txt"}, shown)
     End Sub
 
     <Fact>
