@@ -376,6 +376,7 @@ Public Class MogishikenTests
             Assert.True(box.Fired)
         End Using
         Assert.Null(err)
+        Assert.Empty(Directory.GetFiles(Dir, "*.wav"))
         Assert.True(main.ButtonStart.Enabled)
     End Sub
 
