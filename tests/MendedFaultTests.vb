@@ -3,10 +3,10 @@ Imports sybetro
 Imports sybetro.My.MyProject
 
 ''' <summary>
-''' The slips of ../shared/spec/slips.md, each run as a user meets it; every test fails with the
-''' mend of its slip taken back.
+''' Faults once found in the program, each run as a user meets it; every test fails with the
+''' mend of its fault taken back.
 ''' </summary>
-Public Class SlipTests
+Public Class MendedFaultTests
     Inherits ProgramTest
 
     ''' <summary>Registers text files in ton2kh_e3.ini or ton2kh_j3.ini, all checked.</summary>
@@ -28,7 +28,7 @@ Public Class SlipTests
         GetType(Control).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
     End Sub
 
-    '--- Slips 1 to 4: the option files
+    '--- The option files
 
     <Theory, InlineData(True), InlineData(False)>
     Public Sub ChosenLastCharacterAndPortsComeBackAndALoadCountsTheChoiceOnce(english As Boolean)
@@ -57,7 +57,7 @@ Public Class SlipTests
         Assert.Equal(2, If(english, IntCountUserChoseLetters, IntCountUserChoseJpLetters))
     End Sub
 
-    '--- Slips 5 to 7: DialogOptionMogishiken's list of exam texts
+    '--- DialogOptionMogishiken's list of exam texts
 
     <Fact>
     Public Sub TextTypedIntoANewFileIsRegisteredAndSavedOnOK()
@@ -127,7 +127,7 @@ Public Class SlipTests
         Assert.Equal({"True", "True", "True"}, {"CHECKED1", "CHECKED2", "CHECKED3"}.Select(Function(k) ReadOption("ton2kh_e3.ini", k)))
     End Sub
 
-    '--- Slips 8 to 10: exam texts in Japanese
+    '--- Exam texts in Japanese
 
     <Fact>
     Public Sub JapaneseExamTextsUseTheJapaneseTextFlagsModeAndEncoding()
@@ -149,7 +149,7 @@ Public Class SlipTests
         main.ComboBoxMogishikenMenu.SelectedIndex = 3
         Dim d = Forms.DialogOptionMogishiken
         Dim isD As Func(Of Form, Boolean) = Function(f) TypeOf f Is DialogOptionMogishiken
-        ' Slip 9: closed while the text is to be chosen (出題時選択), nothing is saved.
+        ' Closed while the text is to be chosen (出題時選択), nothing is saved.
         Using WhenOpen(isD,
                        Sub(f)
                            d.CheckedListBoxText.SetItemChecked(0, False)
@@ -158,7 +158,7 @@ Public Class SlipTests
             main.ButtonStart.PerformClick()
         End Using
         Assert.Equal("True", ReadOption("ton2kh_j3.ini", "CHECKED1"))
-        ' Slip 8: a click on the text plays it, read as Shift_JIS.
+        ' A click on the text plays it, read as Shift_JIS.
         Using WhenOpen(isD,
                        Sub(f)
                            d.CheckedListBoxText.SelectedIndex = 0
@@ -170,7 +170,7 @@ Public Class SlipTests
             main.ButtonStart.PerformClick()
         End Using
         Assert.StartsWith("ホレ アイウ エオ", main.StrAnswerMogi)
-        ' Slip 10: the WAVE file of one text, asked for in Japanese.
+        ' The WAVE file of one text, asked for in Japanese.
         Dim wave = Path.Combine(Dir, "exam.wav")
         Dim prompts As New List(Of String)
         d.OpenFileDialogTextFile.InitialDirectory = Dir
@@ -194,7 +194,7 @@ Public Class SlipTests
         StartAndCloseTests.CheckWave(wave)
     End Sub
 
-    '--- Slips 11 to 15: the other dialogs
+    '--- The other dialogs
 
     <Fact>
     Public Sub ResultsListShowsNoOldListAfterCancel()
@@ -255,12 +255,12 @@ Public Class SlipTests
         Using WhenOpen(Function(f) TypeOf f Is DialogMakeWaveFileOption,
                        Sub(f)
                            Dim d = Forms.DialogMakeWaveFileOption
-                           ' Slip 14: two 疑似和文 files asked; a change of another count keeps OK usable.
+                           ' Two 疑似和文 files asked; a change of another count keeps OK usable.
                            d.NumericUpDownGijiEibun.Value = 2
                            d.NumericUpDown5Moji.Value = 1
                            d.NumericUpDown5Moji.Value = 0
                            okAfterChange = d.OK_Button.Enabled
-                           ' Slip 15: Esc pressed on a control of the dialog reaches the dialog.
+                           ' Esc pressed on a control of the dialog reaches the dialog.
                            Dim c As Control = d.NumericUpDownHuteichou
                            c.Focus()
                            Dim m = Message.Create(c.Handle, &H100, New IntPtr(Keys.Escape), IntPtr.Zero)
@@ -274,7 +274,7 @@ Public Class SlipTests
         Assert.True(aborted)
     End Sub
 
-    '--- Slips 16 and 17: sound and code
+    '--- Sound and code
 
     <Fact>
     Public Sub UnknownCharacterAddsNoTone()
