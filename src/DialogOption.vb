@@ -22,10 +22,10 @@ Public Class DialogOption
         Dim blToneChanged As Boolean = TrackBarSoundQuality.Value <> PvValues(0) Or TrackBarSoundVolume.Value <> PvValues(1)
         If BlOptionSelectedEnglishCw Then
             IntOptionEnglishTextSelectMode = If(RadioButtonSelfSelect.Checked, 2, 1)
-            PlSaveAllOptions(1)
+            PlSaveAllOptions(SETTING_KIHON)
         Else
             IntOptionJapaneseTextSelectMode = If(RadioButtonSelfSelect.Checked, 2, 1)
-            PlSaveJapaneseAllOptions(1)
+            PlSaveJapaneseAllOptions(SETTING_JP_KIHON)
         End If
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
@@ -57,9 +57,9 @@ Public Class DialogOption
 
     Private Sub PvSaveList()
         If BlOptionSelectedEnglishCw Then
-            PlSaveAllOptions(2)
+            PlSaveAllOptions(SETTING_GIJIEIBUN)
         Else
-            PlSaveJapaneseAllOptions(2)
+            PlSaveJapaneseAllOptions(SETTING_JP_GIJIWABUN)
         End If
     End Sub
 

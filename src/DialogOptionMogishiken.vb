@@ -38,8 +38,8 @@ Public Class DialogOptionMogishiken
             ' the list view.
             RichTextBoxEditText.Left = -20000
             PanelCheckedListBox.Left = 10
-            PlSaveJapaneseAllOptions(1)
-            PlSaveJapaneseAllOptions(3)
+            PlSaveJapaneseAllOptions(SETTING_JP_KIHON)
+            PlSaveJapaneseAllOptions(SETTING_JP_MOGISHIKEN)
         ElseIf BlOptionSelectedEnglishCw = True Then
             If RadioButtonRandomText.Checked = True Then
                 IntOptionEnglishTextSelectMode = 1
@@ -50,8 +50,8 @@ Public Class DialogOptionMogishiken
             ButtonSaveOptions.Enabled = False
             RichTextBoxEditText.Left = -20000
             PanelCheckedListBox.Left = 10
-            PlSaveAllOptions(1)
-            PlSaveAllOptions(3)
+            PlSaveAllOptions(SETTING_KIHON)
+            PlSaveAllOptions(SETTING_MOGISHIKEN)
         End If
     End Sub
 
@@ -515,7 +515,7 @@ Public Class DialogOptionMogishiken
         Dim intTotal As Integer
         Select Case BlOptionSelectedEnglishCw
             Case False
-                PlLoadJapaneseAllOptions(False, 3)
+                PlLoadJapaneseAllOptions(False, SETTING_JP_MOGISHIKEN)
                 CheckBoxAutoAddStartEndCode.Checked = BlOptionJpAutoAddStartEndCode
                 ' CInt(True) is -1 and CInt(False) is 0, while PvSaveOptions stores modes 1 or 2.
                 ' For a saved mode this test is false, and the radio state is copied from
@@ -586,7 +586,7 @@ Public Class DialogOptionMogishiken
                     Next
                 End If
             Case True
-                PlLoadAllOptions(False, 3)
+                PlLoadAllOptions(False, SETTING_MOGISHIKEN)
                 CheckBoxAutoAddStartEndCode.Checked = BlOptionAutoAddStartEndCode
                 If (IntOptionEnglishTextSelectMode = CInt(DialogOption.RadioButtonRandomText.Checked)) Then
                     RadioButtonRandomText.Checked = CBool(IntOptionEnglishTextSelectMode)

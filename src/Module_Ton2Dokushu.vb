@@ -3,7 +3,6 @@ Option Explicit On
 Imports System.IO
 Imports Microsoft.DirectX.DirectSound
 Imports VB = Microsoft.VisualBasic
-Imports DirectSoundSub
 Imports System.Media
 Imports System.Timers
 
@@ -964,22 +963,22 @@ Partial Module Module_Ton2Dokushu
                 BlSwitch = True
                 ' Sections load in order 1, 2, 3. Section 1 with bl1stboot True also applies the
                 ' language choice to the main form.
-                PlLoadAllOptions(True, 1)
-                PlLoadAllOptions(True, 2)
-                PlLoadAllOptions(True, 3)
+                PlLoadAllOptions(True, SETTING_KIHON)
+                PlLoadAllOptions(True, SETTING_GIJIEIBUN)
+                PlLoadAllOptions(True, SETTING_MOGISHIKEN)
                 ' Runs only after all three sections are loaded.
                 frmMain.PlChangedOptions("OTHER_FORM")
             Case "BOOT=2"
                 BlSwitch = False
-                PlLoadJapaneseAllOptions(True, 1)
-                PlLoadJapaneseAllOptions(True, 2)
-                PlLoadJapaneseAllOptions(True, 3)
+                PlLoadJapaneseAllOptions(True, SETTING_JP_KIHON)
+                PlLoadJapaneseAllOptions(True, SETTING_JP_GIJIWABUN)
+                PlLoadJapaneseAllOptions(True, SETTING_JP_MOGISHIKEN)
                 frmMain.PlChangedOptions("OTHER_FORM")
             Case "BOOT=", ""
                 BlSwitch = True
-                PlLoadAllOptions(True, 1)
-                PlLoadAllOptions(True, 2)
-                PlLoadAllOptions(True, 3)
+                PlLoadAllOptions(True, SETTING_KIHON)
+                PlLoadAllOptions(True, SETTING_GIJIEIBUN)
+                PlLoadAllOptions(True, SETTING_MOGISHIKEN)
                 frmMain.PlChangedOptions("OTHER_FORM")
         End Select
     End Sub
@@ -1000,7 +999,7 @@ Partial Module Module_Ton2Dokushu
         Dim StrOptionBuffer() As String, StrOptionBuffer2() As String
 
         Select Case intLoadingOption
-            Case 1
+            Case SETTING_KIHON
                 Try
                     StrOptionBuffer = System.IO.File.ReadAllLines(System.Windows.Forms.Application.StartupPath & StrSaveEgMainOptionsPath)
                 Catch IOEx As System.IO.FileNotFoundException
@@ -1141,7 +1140,7 @@ Partial Module Module_Ton2Dokushu
                     frmMain.TimerUserChoseLetters.Enabled = True
                 End If
 
-            Case 2 '疑似英文
+            Case SETTING_GIJIEIBUN '疑似英文
                 Try
                     StrOptionBuffer = System.IO.File.ReadAllLines(System.Windows.Forms.Application.StartupPath & StrSaveGijiEibunOptionsPath)
                 Catch IOEx As System.IO.FileNotFoundException
@@ -1212,7 +1211,7 @@ Partial Module Module_Ton2Dokushu
 
             ' Same three-line format as the section above, with keys TEFNAME, TEFPATH and CHECKED
             ' and the list in DialogOptionMogishiken.
-            Case 3 '模擬試験モードの英文
+            Case SETTING_MOGISHIKEN '模擬試験モードの英文
                 Try
                     StrOptionBuffer = System.IO.File.ReadAllLines(System.Windows.Forms.Application.StartupPath & StrSaveMogishikenEnglishTextModeOptionsPath)
                 Catch IOEx As System.IO.FileNotFoundException
@@ -1296,7 +1295,7 @@ Partial Module Module_Ton2Dokushu
         Dim StrSaveText3 As String
 
         Select Case intSelectSaveOptions
-            Case 1
+            Case SETTING_KIHON
                 ReDim StrArray(OPTION_JPN_N - 1)
 
                 ' The controls are read back into the module fields first, so after saving the
@@ -1481,7 +1480,7 @@ Partial Module Module_Ton2Dokushu
                                                         StrArray(intLp) & vbCrLf, True)
                 Next intLp
 
-            Case 2
+            Case SETTING_GIJIEIBUN
                 Try
                     My.Computer.FileSystem.DeleteFile(Application.StartupPath & StrSaveGijiEibunOptionsPath)
                 Catch ex As Exception
@@ -1519,7 +1518,7 @@ Partial Module Module_Ton2Dokushu
                     End If
                 Next
 
-            Case 3
+            Case SETTING_MOGISHIKEN
                 Try
                     My.Computer.FileSystem.DeleteFile(Application.StartupPath & StrSaveMogishikenEnglishTextModeOptionsPath)
                 Catch ex As Exception
@@ -1589,7 +1588,7 @@ Partial Module Module_Ton2Dokushu
         'α版　デバッグ用_Ver1.23b以前設定データ互換用の
         'エラー回避!!
         Select Case intLoadingOption
-            Case 1
+            Case SETTING_JP_KIHON
                 If BlOptionSelectedEnglishCw Then Exit Sub
                 'ファイルを存在チェック
                 Try
@@ -1745,7 +1744,7 @@ Partial Module Module_Ton2Dokushu
                     frmMain.TimerUserChoseLetters.Enabled = True
                 End If
 
-            Case 2
+            Case SETTING_JP_GIJIWABUN
                 '疑似和文読み込み
                 'ファイルを存在チェック
                 Try
@@ -1826,7 +1825,7 @@ Partial Module Module_Ton2Dokushu
                 Next
 
 
-            Case 3
+            Case SETTING_JP_MOGISHIKEN
                 '模擬試験
                 '必要なファイルの存在チェック
                 Try
@@ -1981,7 +1980,7 @@ Partial Module Module_Ton2Dokushu
         ' the loop below.
         Dim StrSaveOptions(91) As String
         Select Case intSelectSaveOptions
-            Case 1
+            Case SETTING_JP_KIHON
                 '以下、 IntJpOptionTone, IntJpOptionSpeed の二つの
                 '変数への代入は、従来は frmMain.Load にあったが、
                 ' PlLoadJapaneseAllOptions() の方へ移転した
@@ -2207,7 +2206,7 @@ Partial Module Module_Ton2Dokushu
                     ' the file always ends with an empty last line.
                     My.Computer.FileSystem.WriteAllText(System.Windows.Forms.Application.StartupPath & StrSaveJpnMainOptionsPath, StrSaveOptions(i) & vbNewLine, True)
                 Next
-            Case 2
+            Case SETTING_JP_GIJIWABUN
                 'save gijiwabun options
                 'FNAME=でgijiwabunオプションが管理される。 
                 'そのため、ファイル名を管理するStrOptionGijiWabunLoadName(d)にgijiwabunファイル名を設定することにより、
@@ -2264,7 +2263,7 @@ Partial Module Module_Ton2Dokushu
                     End If
 
                 Next
-            Case 3
+            Case SETTING_JP_MOGISHIKEN
 
                 '摸擬試験漢字モードと日本語モードが共有するコントロールを保存する設定をしていないので、
                 '現状のモードに拘わらず、独立した文を実行してINIファイルへ書き込む(2018-02-22)

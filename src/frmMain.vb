@@ -107,9 +107,9 @@ Public Class frmMain
     Private Sub PlSaveOptions()
         PlKeepControlOptions()
         If BlOptionSelectedEnglishCw Then
-            PlSaveAllOptions(1)
+            PlSaveAllOptions(SETTING_KIHON)
         Else
-            PlSaveJapaneseAllOptions(1)
+            PlSaveJapaneseAllOptions(SETTING_JP_KIHON)
         End If
     End Sub
 
@@ -251,15 +251,15 @@ Public Class frmMain
         DialogOptionMogishiken.CheckedListBoxText.Items.Clear()
         If blEnglish Then
             DialogOption.CheckedListBoxGijiEibun.Items.Clear()
-            PlLoadAllOptions(False, 1)
-            PlLoadAllOptions(False, 2)
-            PlLoadAllOptions(False, 3)
+            PlLoadAllOptions(False, SETTING_KIHON)
+            PlLoadAllOptions(False, SETTING_GIJIEIBUN)
+            PlLoadAllOptions(False, SETTING_MOGISHIKEN)
             PlButtonOnOff(StrOptionRange)
         Else
             DialogOption.CheckedListBoxGijiWabun.Items.Clear()
-            PlLoadJapaneseAllOptions(False, 1)
-            PlLoadJapaneseAllOptions(False, 2)
-            PlLoadJapaneseAllOptions(False, 3)
+            PlLoadJapaneseAllOptions(False, SETTING_JP_KIHON)
+            PlLoadJapaneseAllOptions(False, SETTING_JP_GIJIWABUN)
+            PlLoadJapaneseAllOptions(False, SETTING_JP_MOGISHIKEN)
             PlButtonOnOff(StrJpOptionRange)
         End If
         BlLoadingOptions = False
