@@ -321,10 +321,8 @@ Partial Module Module_MakeToneFile
             .dataLabel = "data"
             .totalSize = 0
             .datasize = 0
-            ' SND_NOSTOP is &H10, which is 16, the size of a PCM fmt chunk. Changing that constant
-            ' changes this header field, and also the bit depth that Make_Dot and Make_Dash pass
-            ' in.
-            .fmtChkSize = SND_NOSTOP
+            ' 16 is the size of a PCM fmt chunk.
+            .fmtChkSize = 16
             .fmtTag = 1
             .channelTag = CShort(ch)
             .smplPerSec = CInt(smpl)
@@ -519,14 +517,14 @@ Partial Module Module_MakeToneFile
 
         ' The header must be written first. writeData then patches the two size fields that
         ' genWavHeader leaves at 0 and appends the samples.
-        If writeWavHeader(lngSampling, 1, SND_NOSTOP, iFilePath) Then writeData(Wav_Dot, iFilePath)
+        If writeWavHeader(lngSampling, 1, 16, iFilePath) Then writeData(Wav_Dot, iFilePath)
     End Sub
 
     Public Sub Make_Dash(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim iFilePath As String
         iFilePath = Application.StartupPath & "\Sound\dash.wav"
 
-        If writeWavHeader(lngSampling, 1, SND_NOSTOP, iFilePath) Then writeData(Wav_Dash, iFilePath)
+        If writeWavHeader(lngSampling, 1, 16, iFilePath) Then writeData(Wav_Dash, iFilePath)
     End Sub
 
     Public Sub Make_Dot2(ByVal Speed As Short, ByVal intFrequency As Integer, ByVal lngSampling As Long)
@@ -866,7 +864,7 @@ Partial Module Module_MakeToneFile
         ' holds nothing but silence.
         ReDim wavDummy(0)
         AddSilence(wavDummy, lngSampling, 1000, 0)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDummy, fname)
     End Sub
 
@@ -885,7 +883,7 @@ Partial Module Module_MakeToneFile
         Next
         ' A: dot dash.
         Call Add2Data(wavDash, Wav_Dash)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
     Public Sub Make_B(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
@@ -902,7 +900,7 @@ Partial Module Module_MakeToneFile
         Next
         ' B: dash dot dot dot.
         Call Add4Data(wavDash, Wav_Dot, Wav_Dot, Wav_Dot)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
     Public Sub Make_C(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
@@ -919,7 +917,7 @@ Partial Module Module_MakeToneFile
         Next
         ' C: dash dot dash dot.
         Call Add4Data(wavDash, Wav_Dot, Wav_Dash, Wav_Dot)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
 
@@ -937,7 +935,7 @@ Partial Module Module_MakeToneFile
         Next
         ' D: dash dot dot.
         Call Add3Data(wavDash, Wav_Dot, Wav_Dot)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
     Public Sub Make_E(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
@@ -957,7 +955,7 @@ Partial Module Module_MakeToneFile
         ElseIf Speed >= 160 Then
             Call AddSilence(wavDash, lngSampling, 0, IntDot * 3)
         End If
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
 
@@ -975,7 +973,7 @@ Partial Module Module_MakeToneFile
         Next
         ' F: dot dot dash dot.
         Call Add4Data(wavDash, Wav_Dot, Wav_Dash, Wav_Dot)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
 
@@ -993,7 +991,7 @@ Partial Module Module_MakeToneFile
         Next
         ' G: dash dash dot.
         Call Add3Data(wavDash, Wav_Dash, Wav_Dot)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
     Public Sub Make_H(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
@@ -1010,7 +1008,7 @@ Partial Module Module_MakeToneFile
         Next
         ' H: dot dot dot dot.
         Call Add4Data(wavDash, Wav_Dot, Wav_Dot, Wav_Dot)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
     Public Sub Make_I(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
@@ -1037,7 +1035,7 @@ Partial Module Module_MakeToneFile
         ElseIf Speed >= 160 Then
             Call AddSilence(wavDash, lngSampling, 0, IntDot * 3)
         End If
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
 
@@ -1055,7 +1053,7 @@ Partial Module Module_MakeToneFile
         Next
         ' J: dot dash dash dash.
         Call Add4Data(wavDash, Wav_Dash, Wav_Dash, Wav_Dash)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
 
@@ -1073,7 +1071,7 @@ Partial Module Module_MakeToneFile
         Next
         ' K: dash dot dash.
         Call Add3Data(wavDash, Wav_Dot, Wav_Dash)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
 
@@ -1091,7 +1089,7 @@ Partial Module Module_MakeToneFile
         Next
         ' L: dot dash dot dot.
         Call Add4Data(wavDash, Wav_Dash, Wav_Dot, Wav_Dot)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
     Public Sub Make_M(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
@@ -1108,7 +1106,7 @@ Partial Module Module_MakeToneFile
         Next
         ' M: dash dash.
         Call Add2Data(wavDash, Wav_Dash)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
     Public Sub Make_N(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
@@ -1125,7 +1123,7 @@ Partial Module Module_MakeToneFile
         Next
         ' N: dash dot.
         Call Add2Data(wavDash, Wav_Dot)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
 
@@ -1143,7 +1141,7 @@ Partial Module Module_MakeToneFile
         Next
         ' O: dash dash dash.
         Call Add3Data(wavDash, Wav_Dash, Wav_Dash)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
 
@@ -1161,7 +1159,7 @@ Partial Module Module_MakeToneFile
         Next
         ' P: dot dash dash dot.
         Call Add4Data(wavDash, Wav_Dash, Wav_Dash, Wav_Dot)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
 
@@ -1179,7 +1177,7 @@ Partial Module Module_MakeToneFile
         Next
         ' Q: dash dash dot dash.
         Call Add4Data(wavDash, Wav_Dash, Wav_Dot, Wav_Dash)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
 
@@ -1197,7 +1195,7 @@ Partial Module Module_MakeToneFile
         Next
         ' R: dot dash dot.
         Call Add3Data(wavDash, Wav_Dash, Wav_Dot)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
     Public Sub Make_S(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
@@ -1214,7 +1212,7 @@ Partial Module Module_MakeToneFile
         Next
         ' S: dot dot dot.
         Call Add3Data(wavDash, Wav_Dot, Wav_Dot)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
     Public Sub Make_T(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
@@ -1233,7 +1231,7 @@ Partial Module Module_MakeToneFile
         ElseIf Speed >= 160 Then
             Call AddSilence(wavDash, lngSampling, 0, IntDot * 3)
         End If
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
     Public Sub Make_U(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
@@ -1250,7 +1248,7 @@ Partial Module Module_MakeToneFile
         Next
         ' U: dot dot dash.
         Call Add3Data(wavDash, Wav_Dot, Wav_Dash)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
 
@@ -1268,7 +1266,7 @@ Partial Module Module_MakeToneFile
         Next
         ' V: dot dot dot dash.
         Call Add4Data(wavDash, Wav_Dot, Wav_Dot, Wav_Dash)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
 
@@ -1286,7 +1284,7 @@ Partial Module Module_MakeToneFile
         Next
         ' W: dot dash dash.
         Call Add3Data(wavDash, Wav_Dash, Wav_Dash)
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, fname)
+        Call writeWavHeader(lngSampling, 1, 16, fname)
         Call writeData(wavDash, fname)
     End Sub
 
@@ -1326,7 +1324,7 @@ Partial Module Module_MakeToneFile
         Add4Data(Wave3, Wav_Dot, Wav_Dot, Wav_Dash) '・・－
         ' The header goes first and both calls name the same file, so the samples land after the
         ' header as the WAV layout requires; keep this order.
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1343,7 +1341,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dash(i)
         Next
         Add4Data(Wave3, Wav_Dot, Wav_Dash, Wav_Dash) '・－－
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1360,7 +1358,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dash(i)
         Next
         Add4Data(Wave3, Wav_Dash, Wav_Dot, Wav_Dot) '－・・
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1383,7 +1381,7 @@ Partial Module Module_MakeToneFile
         ' The trailing comment here shows the whole sign, seed included, unlike the letters above;
         ' the call itself appends only the four dashes.
         Add5Data(Wave3, Wav_Dash, Wav_Dash, Wav_Dash, Wav_Dash) '・－－－－
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1400,7 +1398,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dot(i)
         Next
         Add5Data(Wave3, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dash) '・・－－－
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1417,7 +1415,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dot(i)
         Next
         Add5Data(Wave3, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dash) '・・・－－
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1434,7 +1432,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dot(i)
         Next
         Add5Data(Wave3, Wav_Dot, Wav_Dot, Wav_Dot, Wav_Dash) '・・・・－
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1451,7 +1449,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dot(i)
         Next
         Add5Data(Wave3, Wav_Dot, Wav_Dot, Wav_Dot, Wav_Dot) '・・・・・
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1471,7 +1469,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dash(i)
         Next
         Add5Data(Wave3, Wav_Dot, Wav_Dot, Wav_Dot, Wav_Dot) '－・・・・
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1488,7 +1486,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dash(i)
         Next
         Add5Data(Wave3, Wav_Dash, Wav_Dot, Wav_Dot, Wav_Dot) '－－・・・
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1505,7 +1503,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dash(i)
         Next
         Add5Data(Wave3, Wav_Dash, Wav_Dash, Wav_Dot, Wav_Dot) '－－－・・
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1522,7 +1520,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dash(i)
         Next
         Add5Data(Wave3, Wav_Dash, Wav_Dash, Wav_Dash, Wav_Dot) '－－－－・
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1539,7 +1537,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dash(i)
         Next
         Add5Data(Wave3, Wav_Dash, Wav_Dash, Wav_Dash, Wav_Dash) '－－－－－
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1560,7 +1558,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dot(i)
         Next
         Add6Data(Wave3, Wav_Dash, Wav_Dot, Wav_Dash, Wav_Dot, Wav_Dash) '・－・－・－
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1577,7 +1575,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dash(i)
         Next
         Add6Data(Wave3, Wav_Dash, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dash) '－－・・－－
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1594,7 +1592,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dot(i)
         Next
         Add6Data(Wave3, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot, Wav_Dot) '・・－－・・
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1613,7 +1611,7 @@ Partial Module Module_MakeToneFile
         ' The header comment gives the full sign; the call appends dot, dot, dash, dot after the
         ' dash seed.
         Add5Data(Wave3, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dot) '－・・－・
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1630,7 +1628,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dash(i)
         Next
         Add5Data(Wave3, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot) '－・－－・
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1647,7 +1645,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dash(i)
         Next
         Add6Data(Wave3, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot, Wav_Dash) '－・－－・－
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1664,7 +1662,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dash(i)
         Next
         Add5Data(Wave3, Wav_Dot, Wav_Dot, Wav_Dot, Wav_Dash) '－・・・－
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1681,7 +1679,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dot(i)
         Next
         Add5Data(Wave3, Wav_Dash, Wav_Dot, Wav_Dash, Wav_Dot) '・－・－・
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1698,7 +1696,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dash(i)
         Next
         Add6Data(Wave3, Wav_Dot, Wav_Dot, Wav_Dot, Wav_Dot, Wav_Dash) '－・・・・－
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1715,7 +1713,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dot(i)
         Next
         Add6Data(Wave3, Wav_Dash, Wav_Dash, Wav_Dash, Wav_Dash, Wav_Dot) '・－－－－・
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1732,7 +1730,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dot(i)
         Next
         Add6Data(Wave3, Wav_Dash, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dot) '・－・・－・
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1749,7 +1747,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dot(i)
         Next
         Add6Data(Wave3, Wav_Dash, Wav_Dash, Wav_Dot, Wav_Dash, Wav_Dot) '・－－・－・
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1769,7 +1767,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dot(i)
         Next
         Add8Data(Wave3, Wav_Dot, Wav_Dot, Wav_Dot, Wav_Dot, Wav_Dot, Wav_Dot, Wav_Dot) '・・・・・・・・
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1786,7 +1784,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dot(i)
         Next
         Add6Data(Wave3, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dot, Wav_Dash) '・・・－・－
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1804,7 +1802,7 @@ Partial Module Module_MakeToneFile
         Next
         ' Two-element sign: Add2Data appends one dash after the dot seed, giving dot dash.
         Add2Data(Wave3, Wav_Dash)
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1821,7 +1819,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dash(i)
         Next
         Add4Data(Wave3, Wav_Dot, Wav_Dot, Wav_Dot) '－・・・
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1838,7 +1836,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dash(i)
         Next
         Add4Data(Wave3, Wav_Dot, Wav_Dash, Wav_Dot) '－・－・
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1856,7 +1854,7 @@ Partial Module Module_MakeToneFile
         Next
         ' Three-element signs use Add3Data with two arrays appended after the seed.
         Add3Data(Wave3, Wav_Dot, Wav_Dot) '－・・
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1886,7 +1884,7 @@ Partial Module Module_MakeToneFile
             AddSilence(Wave3, lngSampling, 0, IntDot * 3)
         End If
         ' AddSilence runs before these calls, so the file receives the padded samples.
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1903,7 +1901,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dot(i)
         Next
         Add4Data(Wave3, Wav_Dot, Wav_Dash, Wav_Dot) '・・－・
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1920,7 +1918,7 @@ Partial Module Module_MakeToneFile
             Wave3(i) = Wav_Dash(i)
         Next
         Add3Data(Wave3, Wav_Dash, Wav_Dot) '－－・
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1938,7 +1936,7 @@ Partial Module Module_MakeToneFile
         Next
         ' Four dots: the seeded dot plus three appended by Add4Data.
         Add4Data(Wave3, Wav_Dot, Wav_Dot, Wav_Dot) '・・・・
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FileName)
+        writeWavHeader(lngSampling, 1, 16, FileName)
         writeData(Wave3, FileName)
     End Sub
 
@@ -1997,7 +1995,7 @@ Partial Module Module_MakeToneFile
 
         ' Every builder calls writeWavHeader before writeData on the same file name beside the
         ' executable.
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
     End Sub
     ''' <summary>
@@ -2015,7 +2013,7 @@ Partial Module Module_MakeToneFile
 
         Add4Data(WaveDash, Wav_Dash, Wav_Dash, Wav_Dash)
 
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2033,7 +2031,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add3Data(WaveDash, Wav_Dot, Wav_Dash)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2051,7 +2049,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add4Data(WaveDash, Wav_Dash, Wav_Dot, Wav_Dot)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2069,7 +2067,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add2Data(WaveDash, Wav_Dash)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2087,7 +2085,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add2Data(WaveDash, Wav_Dot)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2105,7 +2103,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add3Data(WaveDash, Wav_Dash, Wav_Dash)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2123,7 +2121,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add4Data(WaveDash, Wav_Dash, Wav_Dash, Wav_Dot)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2141,7 +2139,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add4Data(WaveDash, Wav_Dash, Wav_Dot, Wav_Dash)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2159,7 +2157,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add3Data(WaveDash, Wav_Dash, Wav_Dot)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2177,7 +2175,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add3Data(WaveDash, Wav_Dot, Wav_Dot)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2202,7 +2200,7 @@ Partial Module Module_MakeToneFile
             AddSilence(WaveDash, lngSampling, 0, IntDot * 3)
         End If
 
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2220,7 +2218,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add3Data(WaveDash, Wav_Dot, Wav_Dash)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2239,7 +2237,7 @@ Partial Module Module_MakeToneFile
 
         Add4Data(WaveDash, Wav_Dot, Wav_Dot, Wav_Dash)
 
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2257,7 +2255,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add3Data(WaveDash, Wav_Dash, Wav_Dash)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2276,7 +2274,7 @@ Partial Module Module_MakeToneFile
 
         Add4Data(WaveDash, Wav_Dot, Wav_Dot, Wav_Dash)
 
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2295,7 +2293,7 @@ Partial Module Module_MakeToneFile
 
         Add4Data(WaveDash, Wav_Dot, Wav_Dash, Wav_Dash)
 
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2313,7 +2311,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add4Data(WaveDash, Wav_Dash, Wav_Dot, Wav_Dot)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2331,7 +2329,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add5Data(WaveDash, Wav_Dash, Wav_Dot, Wav_Dash, Wav_Dash)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2349,7 +2347,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add5Data(WaveDash, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dash)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2367,7 +2365,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add5Data(WaveDash, Wav_Dash, Wav_Dot, Wav_Dot, Wav_Dot)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2385,7 +2383,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add5Data(WaveDash, Wav_Dot, Wav_Dash, Wav_Dot, Wav_Dot)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2404,7 +2402,7 @@ Partial Module Module_MakeToneFile
 
         Add4Data(WaveDash, Wav_Dash, Wav_Dash, Wav_Dash)
 
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2423,7 +2421,7 @@ Partial Module Module_MakeToneFile
 
         Add5Data(WaveDash, Wav_Dot, Wav_Dash, Wav_Dot, Wav_Dash)
 
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2442,7 +2440,7 @@ Partial Module Module_MakeToneFile
 
         Add5Data(WaveDash, Wav_Dash, Wav_Dot, Wav_Dash, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2460,7 +2458,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add5Data(WaveDash, Wav_Dash, Wav_Dash, Wav_Dot, Wav_Dash)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2478,7 +2476,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add5Data(WaveDash, Wav_Dash, Wav_Dash, Wav_Dash, Wav_Dot)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2497,7 +2495,7 @@ Partial Module Module_MakeToneFile
 
         Add4Data(WaveDash, Wav_Dash, Wav_Dash, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2516,7 +2514,7 @@ Partial Module Module_MakeToneFile
 
         Add5Data(WaveDash, Wav_Dash, Wav_Dot, Wav_Dash, Wav_Dash)
 
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2536,7 +2534,7 @@ Partial Module Module_MakeToneFile
         Add5Data(WaveDash, Wav_Dot, Wav_Dash, Wav_Dot, Wav_Dot)
 
 
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2555,7 +2553,7 @@ Partial Module Module_MakeToneFile
 
         Add4Data(WaveDash, Wav_Dot, Wav_Dash, Wav_Dash)
 
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2573,7 +2571,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add5Data(WaveDash, Wav_Dash, Wav_Dot, Wav_Dot, Wav_Dash)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2591,7 +2589,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add5Data(WaveDash, Wav_Dot, Wav_Dash, Wav_Dot, Wav_Dash)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2609,7 +2607,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add5Data(WaveDash, Wav_Dot, Wav_Dot, Wav_Dot, Wav_Dash)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2627,7 +2625,7 @@ Partial Module Module_MakeToneFile
         Next i
 
         Add5Data(WaveDash, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dot)
-        writeWavHeader(lngSampling, 1, Module_MakeToneFile.SND_NOSTOP, filename)
+        writeWavHeader(lngSampling, 1, 16, filename)
         writeData(WaveDash, filename)
 
     End Sub
@@ -2664,7 +2662,7 @@ Partial Module Module_MakeToneFile
 
         ' Header first, then samples, because a WAV file starts with its header and the sample
         ' data follows it.
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -2684,7 +2682,7 @@ Partial Module Module_MakeToneFile
         ' Full code: dash, dot, dot, dash, dash.
         Add5Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dash)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -2704,7 +2702,7 @@ Partial Module Module_MakeToneFile
         ' Full code: dot, dash, dash, dot, dot.
         Add5Data(WavSave, Wav_Dash, Wav_Dash, Wav_Dot, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -2724,7 +2722,7 @@ Partial Module Module_MakeToneFile
         ' Full code: dash, dot, dash, dash, dot.
         Add5Data(WavSave, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -2744,7 +2742,7 @@ Partial Module Module_MakeToneFile
         ' Full code: dot, dash, dot, dash.
         Add4Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dash)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -2764,7 +2762,7 @@ Partial Module Module_MakeToneFile
         ' Full code: dot, dash, dot, dash, dot.
         Add5Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dash, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -2784,7 +2782,7 @@ Partial Module Module_MakeToneFile
         ' Full code: dot, dash, dash, dash, dash.
         Add5Data(WavSave, Wav_Dash, Wav_Dash, Wav_Dash, Wav_Dash)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -2804,7 +2802,7 @@ Partial Module Module_MakeToneFile
         ' Full code: dot, dot, dash, dash, dash.
         Add5Data(WavSave, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dash)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -2824,7 +2822,7 @@ Partial Module Module_MakeToneFile
         ' Full code: dot, dot, dot, dash, dash.
         Add5Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dash)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -2844,7 +2842,7 @@ Partial Module Module_MakeToneFile
         ' Full code: dot, dot, dot, dot, dash.
         Add5Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dot, Wav_Dash)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -2864,7 +2862,7 @@ Partial Module Module_MakeToneFile
         ' Full code: five dots.
         Add5Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dot, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -2884,7 +2882,7 @@ Partial Module Module_MakeToneFile
         ' Full code: dash, dot, dot, dot, dot.
         Add5Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dot, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -2904,7 +2902,7 @@ Partial Module Module_MakeToneFile
         ' Full code: dash, dash, dot, dot, dot.
         Add5Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dot, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -2924,7 +2922,7 @@ Partial Module Module_MakeToneFile
         ' Full code: dash, dash, dash, dot, dot.
         Add5Data(WavSave, Wav_Dash, Wav_Dash, Wav_Dot, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -2944,7 +2942,7 @@ Partial Module Module_MakeToneFile
         ' Full code: dash, dash, dash, dash, dot.
         Add5Data(WavSave, Wav_Dash, Wav_Dash, Wav_Dash, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -2964,7 +2962,7 @@ Partial Module Module_MakeToneFile
         ' Full code: five dashes.
         Add5Data(WavSave, Wav_Dash, Wav_Dash, Wav_Dash, Wav_Dash)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -2984,7 +2982,7 @@ Partial Module Module_MakeToneFile
         ' Full code: dot, dot, dash, dash, dot.
         Add5Data(WavSave, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -3004,7 +3002,7 @@ Partial Module Module_MakeToneFile
         ' Full code: dot, dash, dash, dot, dash.
         Add5Data(WavSave, Wav_Dash, Wav_Dash, Wav_Dot, Wav_Dash)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -3024,7 +3022,7 @@ Partial Module Module_MakeToneFile
         ' Six elements: dot, dash, dot, dash, dot, dash.
         Add6Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dash, Wav_Dot, Wav_Dash)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -3044,7 +3042,7 @@ Partial Module Module_MakeToneFile
         ' Six elements: dot, dash, dot, dash, dot, dot.
         Add6Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dash, Wav_Dot, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -3064,7 +3062,7 @@ Partial Module Module_MakeToneFile
         ' Six elements: dash, dot, dash, dash, dot, dash.
         Add6Data(WavSave, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot, Wav_Dash)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -3084,7 +3082,7 @@ Partial Module Module_MakeToneFile
         ' Six elements: dot, dash, dot, dot, dash, dot.
         Add6Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -3104,7 +3102,7 @@ Partial Module Module_MakeToneFile
         ' Six elements: dot, dot, dash, dash, dot, dot.
         Add6Data(WavSave, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -3124,7 +3122,7 @@ Partial Module Module_MakeToneFile
         ' Six elements: dash, dot, dot, dash, dash, dash.
         Add6Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dash)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -3144,7 +3142,7 @@ Partial Module Module_MakeToneFile
         ' Full code: dot, dot, dot, dash, dot.
         Add5Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -3172,7 +3170,7 @@ Partial Module Module_MakeToneFile
         ' The voicing mark is two dots, added after the gap.
         Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -3196,7 +3194,7 @@ Partial Module Module_MakeToneFile
 
         Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -3220,7 +3218,7 @@ Partial Module Module_MakeToneFile
 
         Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -3244,7 +3242,7 @@ Partial Module Module_MakeToneFile
 
         Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -3268,7 +3266,7 @@ Partial Module Module_MakeToneFile
 
         Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -3292,7 +3290,7 @@ Partial Module Module_MakeToneFile
 
         Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -3316,7 +3314,7 @@ Partial Module Module_MakeToneFile
 
         Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -3340,7 +3338,7 @@ Partial Module Module_MakeToneFile
 
         Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
-        writeWavHeader(lngSampling, 1, SND_NOSTOP, FName)
+        writeWavHeader(lngSampling, 1, 16, FName)
         writeData(WavSave, FName)
     End Sub
 
@@ -3398,7 +3396,7 @@ Partial Module Module_MakeToneFile
         ' By this point the character is followed by a gap of IntDot * 3 (3600 for an IntDot of
         ' 1200) and then two dots, the Wabun voiced mark. The gap makes the mark sound as a
         ' separate character after the kana.
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, strWav)
+        Call writeWavHeader(lngSampling, 1, 16, strWav)
         ' writeData uses the same path and runs after writeWavHeader, so the samples follow the
         ' header. lngSampling is the rate given to both AddSilence and the header, so the gap
         ' length and the declared rate agree.
@@ -3438,7 +3436,7 @@ Partial Module Module_MakeToneFile
         '■１文字単位の無音追加
         Call Add3Data(DotData, Wav_Dot, Wav_Dot)
 
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, strWav)
+        Call writeWavHeader(lngSampling, 1, 16, strWav)
         Call writeData(DotData, strWav)
 
     End Sub
@@ -3475,7 +3473,7 @@ Partial Module Module_MakeToneFile
         '■１文字単位の無音追加
         Call Add3Data(DotData, Wav_Dot, Wav_Dot)
 
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, strWav)
+        Call writeWavHeader(lngSampling, 1, 16, strWav)
         Call writeData(DotData, strWav)
 
     End Sub
@@ -3512,7 +3510,7 @@ Partial Module Module_MakeToneFile
         '■１文字単位の無音追加
         Call Add3Data(DotData, Wav_Dot, Wav_Dot)
 
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, strWav)
+        Call writeWavHeader(lngSampling, 1, 16, strWav)
         Call writeData(DotData, strWav)
 
     End Sub
@@ -3549,7 +3547,7 @@ Partial Module Module_MakeToneFile
         '■１文字単位の無音追加
         Call Add3Data(DotData, Wav_Dot, Wav_Dot)
 
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, strWav)
+        Call writeWavHeader(lngSampling, 1, 16, strWav)
         Call writeData(DotData, strWav)
 
     End Sub
@@ -3586,7 +3584,7 @@ Partial Module Module_MakeToneFile
         '■１文字単位の無音追加
         Call Add3Data(DotData, Wav_Dot, Wav_Dot)
 
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, strWav)
+        Call writeWavHeader(lngSampling, 1, 16, strWav)
         Call writeData(DotData, strWav)
 
     End Sub
@@ -3623,7 +3621,7 @@ Partial Module Module_MakeToneFile
         '■１文字単位の無音追加
         Call Add3Data(DotData, Wav_Dot, Wav_Dot)
 
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, strWav)
+        Call writeWavHeader(lngSampling, 1, 16, strWav)
         Call writeData(DotData, strWav)
 
     End Sub
@@ -3660,7 +3658,7 @@ Partial Module Module_MakeToneFile
         '■１文字単位の無音追加
         Call Add3Data(DotData, Wav_Dot, Wav_Dot)
 
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, strWav)
+        Call writeWavHeader(lngSampling, 1, 16, strWav)
         Call writeData(DotData, strWav)
 
     End Sub
@@ -3697,7 +3695,7 @@ Partial Module Module_MakeToneFile
         '■１文字単位の無音追加
         Call Add3Data(DotData, Wav_Dot, Wav_Dot)
 
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, strWav)
+        Call writeWavHeader(lngSampling, 1, 16, strWav)
         Call writeData(DotData, strWav)
 
     End Sub
@@ -3734,7 +3732,7 @@ Partial Module Module_MakeToneFile
         '■１文字単位の無音追加
         Call Add3Data(DotData, Wav_Dot, Wav_Dot)
 
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, strWav)
+        Call writeWavHeader(lngSampling, 1, 16, strWav)
         Call writeData(DotData, strWav)
 
     End Sub
@@ -3769,7 +3767,7 @@ Partial Module Module_MakeToneFile
         '■１文字単位の無音追加
         Call Add3Data(DotData, Wav_Dot, Wav_Dot)
 
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, strWav)
+        Call writeWavHeader(lngSampling, 1, 16, strWav)
         Call writeData(DotData, strWav)
 
     End Sub
@@ -3806,7 +3804,7 @@ Partial Module Module_MakeToneFile
         '■１文字単位の無音追加
         Call Add3Data(DotData, Wav_Dot, Wav_Dot)
 
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, strWav)
+        Call writeWavHeader(lngSampling, 1, 16, strWav)
         Call writeData(DotData, strWav)
 
     End Sub
@@ -3847,7 +3845,7 @@ Partial Module Module_MakeToneFile
 
         ' After the gap this character gets the five-element Wabun half-voiced mark, dot dot dash
         ' dash dot, instead of the two dots used for voiced kana.
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, strWav)
+        Call writeWavHeader(lngSampling, 1, 16, strWav)
         Call writeData(DotData, strWav)
 
 
@@ -3885,7 +3883,7 @@ Partial Module Module_MakeToneFile
         '■(Dot+Dot+Dash+Dash+Dot) 追加
         Call Add6Data(DotData, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot)
 
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, strWav)
+        Call writeWavHeader(lngSampling, 1, 16, strWav)
         Call writeData(DotData, strWav)
 
     End Sub
@@ -3923,7 +3921,7 @@ Partial Module Module_MakeToneFile
         '■(Dot+Dot+Dash+Dash+Dot) 追加
         Call Add6Data(DotData, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot)
 
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, strWav)
+        Call writeWavHeader(lngSampling, 1, 16, strWav)
         Call writeData(DotData, strWav)
 
     End Sub
@@ -3959,7 +3957,7 @@ Partial Module Module_MakeToneFile
         '■(Dot+Dot+Dash+Dash+Dot) 追加
         Call Add6Data(DotData, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot)
 
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, strWav)
+        Call writeWavHeader(lngSampling, 1, 16, strWav)
         Call writeData(DotData, strWav)
 
     End Sub
@@ -3996,7 +3994,7 @@ Partial Module Module_MakeToneFile
         '■(Dot+Dot+Dash+Dash+Dot) 追加
         Call Add6Data(DotData, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot)
 
-        Call writeWavHeader(lngSampling, 1, SND_NOSTOP, strWav)
+        Call writeWavHeader(lngSampling, 1, 16, strWav)
         Call writeData(DotData, strWav)
 
     End Sub
@@ -5471,7 +5469,7 @@ Partial Module Module_MakeToneFile
         ' If the header write fails, writeData is skipped, a message box shows the error, and the
         ' cleanup below still runs.
         Try
-            writeWavHeader(lngSampling, 1, SND_NOSTOP, strPath)
+            writeWavHeader(lngSampling, 1, 16, strPath)
             writeData(pshtToneToMakeFile, strPath)
         Catch ex As IOException
             MsgBox(ex.Message, MsgBoxStyle.Critical, "エラー")
