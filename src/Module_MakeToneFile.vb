@@ -1,11 +1,4 @@
-Imports System
-Imports System.Runtime.InteropServices.Marshal
-Imports Microsoft.DirectX
-Imports Microsoft.DirectX.DirectSound
-Imports System.Windows.Forms
-Imports System.Drawing
 Imports System.IO
-Imports System.Runtime.InteropServices
 Partial Module Module_MakeToneFile
     'サウンドファイル再生用
     Public Declare Function timeGetTime Lib "winmm.dll" () As Integer
@@ -218,7 +211,6 @@ Partial Module Module_MakeToneFile
         Dim coef As Double
         Dim fExpcoef As Double
         Dim maxAmp As Double
-        Dim k As Double
 
         ' The gain is 1 up to 0.45·smpFreq and falls linearly to 0 at smpFreq/2. At 44100 Hz, full
         ' gain holds up to 19845 Hz, and above Nyquist the clip to 0 silences the tone.
@@ -253,7 +245,6 @@ Partial Module Module_MakeToneFile
         Dim coef As Double
         Dim fExpcoef As Double
         Dim maxAmp As Double
-        Dim k As Double
 
         coef = (smpFreq / 2 - Tone.freq) * 20 / smpFreq
         If coef < 0 Then
@@ -280,7 +271,6 @@ Partial Module Module_MakeToneFile
         Dim coef As Double
         Dim fExpcoef As Double
         Dim maxAmp As Double
-        Dim k As Double
 
         coef = (smpFreq / 2 - Tone.freq) * 20 / smpFreq
         If coef < 0 Then
@@ -337,7 +327,6 @@ Partial Module Module_MakeToneFile
 
     Public Function writeWavHeader(ByVal smpl As Long, ByVal ch As Integer, ByVal bitNum As Integer, ByVal FilePath As String) As Boolean
         Dim wHdr As wavHeader
-        Dim errMsg As String
         Dim fN As Integer
 
         wHdr = genWavHeader(smpl, ch, bitNum)
@@ -349,8 +338,7 @@ Partial Module Module_MakeToneFile
             FileClose(fN)
             writeWavHeader = True
         Catch iExp As IO.IOException
-            errMsg = iExp.Message
-            MsgBox(errMsg, MsgBoxStyle.Critical, "エラー")
+            MsgBox(iExp.Message, MsgBoxStyle.Critical, "エラー")
         End Try
     End Function
 
