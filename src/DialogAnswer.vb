@@ -95,8 +95,8 @@ Public Class DialogAnswer
         frmMain.ButtonStart.Enabled = False
         frmMain.ButtonStop.Enabled = True
         ' The play counters and count label are reset so a restarted run counts from zero.
-        frmMain.IntCountPlayingCw1 = 0
-        frmMain.IntCountPlayingCw2 = 0
+        frmMain.IntCountPlayingCwRepeats = 0
+        frmMain.IntCountPlayingCwIndex = 0
         frmMain.LabelShutsudaisuu.Text = "0"
         '送信を再開
         If frmMain.RadioButtonKikinagashi.Checked = True Then

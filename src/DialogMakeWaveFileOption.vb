@@ -343,8 +343,8 @@ frmMain.NumericUpDownMogishikenJushin.Value > 15 Then
     Private Sub ButtonSoundCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSoundCheck.Click
 
         ' --- Sound freq check
-        frmMain.IntCountPlayingCw1 = 1
-        frmMain.IntCountPlayingCw2 = 0
+        frmMain.IntCountPlayingCwRepeats = 1
+        frmMain.IntCountPlayingCwIndex = 0
 
         frmMain.PlLoadSecondBuffer("V")
 

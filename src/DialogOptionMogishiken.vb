@@ -1129,7 +1129,7 @@ Public Class DialogOptionMogishiken
         ElseIf LabelInfoMogishiken.Text = "出題中" And (ButtonCancelMogishiken.Text = "出題中止") Then
             ' Stopping is signalled by writing "ABORT" into frmMain.StrPlayingCw at the current
             ' play position; no timer is stopped here.
-            frmMain.StrPlayingCw(frmMain.IntCountPlayingCw2) = "ABORT"
+            frmMain.StrPlayingCw(frmMain.IntCountPlayingCwIndex) = "ABORT"
             LabelInfoMogishiken.Text = "下のリストから出題したいファイルを選択（クリック）して下さい。"
             ButtonCancelMogishiken.Text = "出題キャンセル"
             frmMain.ButtonStart.Enabled = True

@@ -17,11 +17,11 @@ Public Class frmMain
     Public IntCountStrMogiLen As Integer
     ''' <summary>
     ''' The queue a mode plays from: the words of an exam, or the characters of 符号確認.
-    ''' IntCountPlayingCw2 is the next index; IntCountPlayingCw1 counts the plays of one character.
+    ''' IntCountPlayingCwIndex is the next index; IntCountPlayingCwRepeats counts the plays of one character.
     ''' </summary>
     Public StrPlayingCw() As String
-    Public IntCountPlayingCw1 As Integer
-    Public IntCountPlayingCw2 As Integer
+    Public IntCountPlayingCwRepeats As Integer
+    Public IntCountPlayingCwIndex As Integer
 
     ''' <summary>
     ''' True while options are put into the controls, from the start until Load is done, so their
@@ -416,8 +416,8 @@ Public Class frmMain
         LabelAnswer.Text = ""
         LabelShutsudaisuu.Text = "0"
         LabelSeikaisuu.Text = "0"
-        IntCountPlayingCw1 = 0
-        IntCountPlayingCw2 = 0
+        IntCountPlayingCwRepeats = 0
+        IntCountPlayingCwIndex = 0
         If RadioButtonHugoulkakunin.Checked Then
             ' With the key box, the characters typed are played instead.
             StrPlayingCw = If(CheckBoxHugoukakuninKeyOn.Checked, New String() {}, PlRangeLetters(PlRange()).ToArray())
@@ -457,15 +457,15 @@ Public Class frmMain
     Private Sub TimerRundomizeCw_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerRundomizeCw.Tick
         TimerRundomizeCw.Enabled = False
         If RadioButtonHugoulkakunin.Checked Then
-            If IntCountPlayingCw1 = 0 Then
-                If IntCountPlayingCw2 > UBound(StrPlayingCw) Then
+            If IntCountPlayingCwRepeats = 0 Then
+                If IntCountPlayingCwIndex > UBound(StrPlayingCw) Then
                     If Not CheckBoxHugoukakuninKeyOn.Checked Then PlStop()
                     Exit Sub
                 End If
-                StrCorrectAnswer = StrPlayingCw(IntCountPlayingCw2)
-                IntCountPlayingCw2 += 1
+                StrCorrectAnswer = StrPlayingCw(IntCountPlayingCwIndex)
+                IntCountPlayingCwIndex += 1
             End If
-            IntCountPlayingCw1 += 1
+            IntCountPlayingCwRepeats += 1
             LabelAnswer.Text = StrCorrectAnswer & " " & Trim(Replace(Replace(Replace(PlLetterToDotDash(StrCorrectAnswer, Not BlOptionSelectedEnglishCw), ".", "・"), "/", "－"), "+", " "))
         Else
             StrCorrectAnswer = PlRandomCW(PlRange(), NumericUpDownSpeed.Value, NumericUpDownToneFreq.Value)
@@ -487,7 +487,7 @@ Public Class frmMain
         If _buffer.Status.Playing Then Exit Sub
         TimerPlayingCw.Enabled = False
         If RadioButtonHugoulkakunin.Checked Then
-            If IntCountPlayingCw1 >= DialogOption.NumericUpDownCwPlayTimes.Value Then IntCountPlayingCw1 = 0
+            If IntCountPlayingCwRepeats >= DialogOption.NumericUpDownCwPlayTimes.Value Then IntCountPlayingCwRepeats = 0
             TimerWaitPlayingCw.Interval = Math.Max(1, CInt(DialogOption.NumericUpDownCwSpace.Value * 1000))
             TimerWaitPlayingCw.Enabled = True
         ElseIf RadioButtonKikinagashi.Checked Then
@@ -526,8 +526,8 @@ Public Class frmMain
             If Not BlOptionSelectedEnglishCw Then strLetter = PlCovFileNameToChar(PlCovFileNameToChar(strKey))
             If Not PlRangeLetters("").Contains(strLetter) Then Exit Sub
             StrPlayingCw = New String() {strLetter}
-            IntCountPlayingCw1 = 0
-            IntCountPlayingCw2 = 0
+            IntCountPlayingCwRepeats = 0
+            IntCountPlayingCwIndex = 0
             TimerRundomizeCw.Enabled = True
         End If
     End Sub
@@ -688,16 +688,16 @@ Public Class frmMain
             ' word sounds, so that 出題中止 has a place for its "ABORT" then too.
             StrPlayingCw = Split(StrAnswerMogi & " ", " ")
             IntCountStrMogiLen = Len(StrAnswerMogi)
-            IntCountPlayingCw2 = 0
+            IntCountPlayingCwIndex = 0
         End If
-        If FlagStopButton_On OrElse IntCountPlayingCw2 = UBound(StrPlayingCw) OrElse StrPlayingCw(IntCountPlayingCw2) = "ABORT" Then
+        If FlagStopButton_On OrElse IntCountPlayingCwIndex = UBound(StrPlayingCw) OrElse StrPlayingCw(IntCountPlayingCwIndex) = "ABORT" Then
             TimerPlayingMogishiken.Enabled = False
-            If Not FlagStopButton_On And StrPlayingCw(IntCountPlayingCw2) <> "ABORT" Then DialogAnswer.Show()
+            If Not FlagStopButton_On And StrPlayingCw(IntCountPlayingCwIndex) <> "ABORT" Then DialogAnswer.Show()
             Exit Sub
         End If
-        PlMakeWaveFileTotalSound(StrWaveFilePath, StrPlayingCw(IntCountPlayingCw2) & " ", IntDot, NumericUpDownToneFreq.Value, LngSampling, Not BlOptionSelectedEnglishCw)
+        PlMakeWaveFileTotalSound(StrWaveFilePath, StrPlayingCw(IntCountPlayingCwIndex) & " ", IntDot, NumericUpDownToneFreq.Value, LngSampling, Not BlOptionSelectedEnglishCw)
         PlLoadSecondBuffer(IO.Path.GetFileNameWithoutExtension(StrWaveFilePath))
-        IntCountPlayingCw2 += 1
+        IntCountPlayingCwIndex += 1
     End Sub
 
     ''' <summary>

@@ -201,14 +201,14 @@ Public Class MogishikenTests
         main.ComboBoxMogishikenMenu.SelectedIndex = 0
         main.NumericUpDownMogishikenJushin.Value = 1
         main.ButtonStart.PerformClick()
-        WaitFor(Function() main.IntCountPlayingCw2 = 2)
+        WaitFor(Function() main.IntCountPlayingCwIndex = 2)
         Assert.Matches("^HR HR \[ﾎﾚ\] (\S+ ){3,}\[ﾗﾀ\]$", main.StrAnswerMogi)
         main.ButtonStop.PerformClick()
         Assert.False(main._buffer.Status.Playing)
         Assert.True(main.ButtonStart.Enabled)
         Assert.True(main.ComboBoxMogishikenMenu.Enabled)
         LetTimersRun(2000)
-        Assert.Equal(2, main.IntCountPlayingCw2)
+        Assert.Equal(2, main.IntCountPlayingCwIndex)
         Assert.False(Forms.DialogAnswer.Visible)
     End Sub
 
@@ -272,13 +272,13 @@ Public Class MogishikenTests
         InTheTextList(main, True,
                       Sub(dialog)
                           ClickRow(dialog.CheckedListBoxText, 0)
-                          WaitFor(Function() main.IntCountPlayingCw2 = wordsPlaying)
+                          WaitFor(Function() main.IntCountPlayingCwIndex = wordsPlaying)
                           captions.Add(dialog.ButtonCancelMogishiken.Text)
                           dialog.ButtonCancelMogishiken.PerformClick()
                           captions.Add(dialog.ButtonCancelMogishiken.Text)
                           WaitFor(Function() Not main.TimerPlayingMogishiken.Enabled)
                           LetTimersRun(1000)
-                          stoppedAt = main.IntCountPlayingCw2
+                          stoppedAt = main.IntCountPlayingCwIndex
                           dialog.ButtonCancelMogishiken.PerformClick()
                       End Sub)
         ' No word is played after it, and the list waits for another text.
