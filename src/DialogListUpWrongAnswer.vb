@@ -1,5 +1,3 @@
-Imports System.Windows.Forms
-
 ''' <summary>
 ''' Results dialog shown after a practice session. It copies the question and correct-answer counts
 ''' from frmMain, picks an icon by score, and lists every character whose miss counter is nonzero.
@@ -193,7 +191,7 @@ Public Class DialogListUpWrongAnswer
     ''' </summary>
     Private Sub DialogListUpWrongAnswer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim AllQjn As Integer   '総問題数
+        Dim Shutsudaisuu As Integer   '総問題数
         Dim Seikaisuu As Integer    '正解数
         Dim Persent As Single
         HuseikaiList_Buf = ""
@@ -204,13 +202,13 @@ Public Class DialogListUpWrongAnswer
         ' integers; CInt throws on text it cannot convert.
         LabelShutsudaisuu.Text = frmMain.LabelShutsudaisuu.Text
         LabelSeikaisuu.Text = frmMain.LabelSeikaisuu.Text
-        AllQjn = CInt(LabelShutsudaisuu.Text)
+        Shutsudaisuu = CInt(LabelShutsudaisuu.Text)
         Seikaisuu = CInt(LabelSeikaisuu.Text)
         ' In VB, Integer / Integer yields a floating-point quotient, not a truncated one. For
         ' example, 8 correct out of 10 gives 0.8 and 7 out of 10 gives 0.7. With zero questions
         ' the result is NaN (0/0) or infinity, no branch below matches, and the form keeps the
         ' icon it already had.
-        Persent = Seikaisuu / AllQjn
+        Persent = Seikaisuu / Shutsudaisuu
         ' Score bands: exactly 1 is Perfect; from 0.8 up to below 1 is Good; from 0.5 up to below
         ' 0.8 is Soso; from 0 up to below 0.5 is Bad. The lower bound of each band is inclusive,
         ' so 8 out of 10 lands in Good and 5 out of 10 in Soso.
@@ -1251,7 +1249,7 @@ Public Class DialogListUpWrongAnswer
         ' An all-correct score replaces the list with a fixed message, even if some counters are
         ' nonzero. With zero questions and zero correct, 0 = 0 also holds, so the message shows in
         ' that case too.
-        If Seikaisuu = AllQjn Then
+        If Seikaisuu = Shutsudaisuu Then
             Me.TextBoxWrongLettersList.Text = "不正解の符号なし。"
         End If
     End Sub

@@ -244,24 +244,22 @@ Public Class DialogOptionMogishiken
     Private Sub ButtonRegistry_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRegistry.Click
         Select Case BlOptionSelectedEnglishCw
             Case True
-                Dim dr As DialogResult = OpenFileDialogTextFile.ShowDialog()
-                If dr = DialogResult.Cancel Then
+                If OpenFileDialogTextFile.ShowDialog() = DialogResult.Cancel Then
                     Exit Sub
                 End If
                 Dim strOpenFileName As String
-                Dim strOpenFilePath As String = OpenFileDialogTextFile.FileName
-                strOpenFileName = System.IO.Path.GetFileName(strOpenFilePath)
+                strOpenFileName = System.IO.Path.GetFileName(OpenFileDialogTextFile.FileName)
                 Dim intTotal As Integer
-                Dim strChecklBoxItems As String
+                Dim strItemName As String
                 intTotal = CheckedListBoxText.Items.Count
                 If intTotal <> 0 Then
                     Dim intLoop As Integer
                     For intLoop = 0 To intTotal - 1
-                        strChecklBoxItems = CStr(CheckedListBoxText.Items.Item(intLoop))
+                        strItemName = CStr(CheckedListBoxText.Items.Item(intLoop))
                         ' Names are compared without their folder, so a file with the same name in
                         ' another folder is also refused. Keeping names unique is what lets
                         ' removal find an item by its text.
-                        If strChecklBoxItems = strOpenFileName Then
+                        If strItemName = strOpenFileName Then
                             MsgBox("同名ファイルは登録出来ません。", MsgBoxStyle.Critical, "エラー")
                             Exit Sub
                         End If
@@ -342,21 +340,19 @@ Public Class DialogOptionMogishiken
                 End If
 
             Case False
-                Dim dr As DialogResult = OpenFileDialogTextFile.ShowDialog()
-                If dr = DialogResult.Cancel Then
+                If OpenFileDialogTextFile.ShowDialog() = DialogResult.Cancel Then
                     Exit Sub
                 End If
                 Dim strOpenFileName As String
-                Dim strOpenFilePath As String = OpenFileDialogTextFile.FileName
-                strOpenFileName = System.IO.Path.GetFileName(strOpenFilePath)
+                strOpenFileName = System.IO.Path.GetFileName(OpenFileDialogTextFile.FileName)
                 Dim intTotal As Integer
-                Dim strChecklBoxItems As String
+                Dim strItemName As String
                 intTotal = CheckedListBoxText.Items.Count
                 If intTotal <> 0 Then
                     Dim intLoop As Integer
                     For intLoop = 0 To intTotal - 1
-                        strChecklBoxItems = CStr(CheckedListBoxText.Items.Item(intLoop))
-                        If strChecklBoxItems = strOpenFileName Then
+                        strItemName = CStr(CheckedListBoxText.Items.Item(intLoop))
+                        If strItemName = strOpenFileName Then
                             MsgBox("同名ファイルは登録出来ません。", MsgBoxStyle.Critical, "エラー")
                             Exit Sub
                         End If
@@ -715,10 +711,10 @@ Public Class DialogOptionMogishiken
                     LabelInfoMogishiken.Text = "出題中"
                     ' The clicked row index picks the path, so it finds the right file only while
                     ' list and arrays are aligned.
-                    Dim selepath As Integer = CheckedListBoxText.SelectedIndex
+                    Dim intSelectedIndex As Integer = CheckedListBoxText.SelectedIndex
                     Dim inputstr() As String
                     Try
-                        inputstr = System.IO.File.ReadAllLines(StrOptionMogishikenEnglishTextModeLoadPath(selepath))
+                        inputstr = System.IO.File.ReadAllLines(StrOptionMogishikenEnglishTextModeLoadPath(intSelectedIndex))
                     Catch ex As System.IO.FileNotFoundException
                         Dim resulttest As Object
                         resulttest = MsgBox("登録したファイルが見つかりません。登録を削除してください。", MsgBoxStyle.Critical Or MsgBoxStyle.OkCancel, "確認")
@@ -727,7 +723,7 @@ Public Class DialogOptionMogishiken
                                 ' The entry leaves the arrays with its list item, as in
                                 ' ButtonRemoveOne_Click.
                                 Dim intC As Integer
-                                For intC = selepath To CheckedListBoxText.Items.Count - 2
+                                For intC = intSelectedIndex To CheckedListBoxText.Items.Count - 2
                                     StrOptionMogishikenEnglishTextModeLoadName(intC) = StrOptionMogishikenEnglishTextModeLoadName(intC + 1)
                                     StrOptionMogishikenEnglishTextModeLoadPath(intC) = StrOptionMogishikenEnglishTextModeLoadPath(intC + 1)
                                     BlOptionMogishikenEnglishTextModeLoadChecked(intC) = BlOptionMogishikenEnglishTextModeLoadChecked(intC + 1)
@@ -735,7 +731,7 @@ Public Class DialogOptionMogishiken
                                 ReDim Preserve StrOptionMogishikenEnglishTextModeLoadName(CheckedListBoxText.Items.Count - 2)
                                 ReDim Preserve StrOptionMogishikenEnglishTextModeLoadPath(CheckedListBoxText.Items.Count - 2)
                                 ReDim Preserve BlOptionMogishikenEnglishTextModeLoadChecked(CheckedListBoxText.Items.Count - 2)
-                                CheckedListBoxText.Items.RemoveAt(selepath)
+                                CheckedListBoxText.Items.RemoveAt(intSelectedIndex)
                                 PvSaveOptions()
                             Case MsgBoxResult.Cancel
                                 Exit Sub
@@ -771,10 +767,10 @@ Public Class DialogOptionMogishiken
                     BlMakeMogiText = CStr(False)
                     frmMain.PanelEnglish.Enabled = False
                     LabelInfoMogishiken.Text = "出題中"
-                    Dim selepath As Integer = CheckedListBoxText.SelectedIndex
+                    Dim intSelectedIndex As Integer = CheckedListBoxText.SelectedIndex
                     Dim inputstr() As String
                     Try
-                        inputstr = System.IO.File.ReadAllLines(StrOptionMogishikenJapaneseTextModeLoadPath(selepath), System.Text.Encoding.GetEncoding("shift_jis"))
+                        inputstr = System.IO.File.ReadAllLines(StrOptionMogishikenJapaneseTextModeLoadPath(intSelectedIndex), System.Text.Encoding.GetEncoding("shift_jis"))
                     Catch ex As System.IO.FileNotFoundException
                         Dim resulttest As Object
                         resulttest = MsgBox("登録したファイルが見つかりません。登録を削除してください。", MsgBoxStyle.Critical Or MsgBoxStyle.OkCancel, "確認")
@@ -783,7 +779,7 @@ Public Class DialogOptionMogishiken
                                 ' The entry leaves the arrays with its list item, as in
                                 ' ButtonRemoveOne_Click.
                                 Dim intC As Integer
-                                For intC = selepath To CheckedListBoxText.Items.Count - 2
+                                For intC = intSelectedIndex To CheckedListBoxText.Items.Count - 2
                                     StrOptionMogishikenJapaneseTextModeLoadName(intC) = StrOptionMogishikenJapaneseTextModeLoadName(intC + 1)
                                     StrOptionMogishikenJapaneseTextModeLoadPath(intC) = StrOptionMogishikenJapaneseTextModeLoadPath(intC + 1)
                                     BlOptionMogishikenJapaneseTextModeLoadChecked(intC) = BlOptionMogishikenJapaneseTextModeLoadChecked(intC + 1)
@@ -791,7 +787,7 @@ Public Class DialogOptionMogishiken
                                 ReDim Preserve StrOptionMogishikenJapaneseTextModeLoadName(CheckedListBoxText.Items.Count - 2)
                                 ReDim Preserve StrOptionMogishikenJapaneseTextModeLoadPath(CheckedListBoxText.Items.Count - 2)
                                 ReDim Preserve BlOptionMogishikenJapaneseTextModeLoadChecked(CheckedListBoxText.Items.Count - 2)
-                                CheckedListBoxText.Items.RemoveAt(selepath)
+                                CheckedListBoxText.Items.RemoveAt(intSelectedIndex)
                                 PvSaveOptions()
                             Case MsgBoxResult.Cancel
                                 Exit Sub
@@ -814,25 +810,25 @@ Public Class DialogOptionMogishiken
     ''' SetItemChecked during registration.
     ''' </summary>
     Private Sub CheckedListBoxText_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles CheckedListBoxText.ItemCheck
-        Dim intSelectIndex As Integer
-        intSelectIndex = e.Index
+        Dim intItemIndex As Integer
+        intItemIndex = e.Index
         ButtonRemoveOne.Enabled = True
         ButtonRemoveAll.Enabled = True
         Select Case BlOptionSelectedEnglishCw
             Case True
-                If intSelectIndex <= UBound(BlOptionMogishikenEnglishTextModeLoadChecked) Then
-                    If CheckedListBoxText.GetItemCheckState(intSelectIndex) = CheckState.Checked Then
-                        BlOptionMogishikenEnglishTextModeLoadChecked(intSelectIndex) = False
-                    ElseIf CheckedListBoxText.GetItemCheckState(intSelectIndex) = CheckState.Unchecked Then
-                        BlOptionMogishikenEnglishTextModeLoadChecked(intSelectIndex) = True
+                If intItemIndex <= UBound(BlOptionMogishikenEnglishTextModeLoadChecked) Then
+                    If CheckedListBoxText.GetItemCheckState(intItemIndex) = CheckState.Checked Then
+                        BlOptionMogishikenEnglishTextModeLoadChecked(intItemIndex) = False
+                    ElseIf CheckedListBoxText.GetItemCheckState(intItemIndex) = CheckState.Unchecked Then
+                        BlOptionMogishikenEnglishTextModeLoadChecked(intItemIndex) = True
                     End If
                 End If
             Case False
-                If intSelectIndex <= UBound(BlOptionMogishikenJapaneseTextModeLoadChecked) Then
-                    If CheckedListBoxText.GetItemCheckState(intSelectIndex) = CheckState.Checked Then
-                        BlOptionMogishikenJapaneseTextModeLoadChecked(intSelectIndex) = False
-                    ElseIf CheckedListBoxText.GetItemCheckState(intSelectIndex) = CheckState.Unchecked Then
-                        BlOptionMogishikenJapaneseTextModeLoadChecked(intSelectIndex) = True
+                If intItemIndex <= UBound(BlOptionMogishikenJapaneseTextModeLoadChecked) Then
+                    If CheckedListBoxText.GetItemCheckState(intItemIndex) = CheckState.Checked Then
+                        BlOptionMogishikenJapaneseTextModeLoadChecked(intItemIndex) = False
+                    ElseIf CheckedListBoxText.GetItemCheckState(intItemIndex) = CheckState.Unchecked Then
+                        BlOptionMogishikenJapaneseTextModeLoadChecked(intItemIndex) = True
                     End If
                 End If
         End Select
@@ -852,8 +848,7 @@ Public Class DialogOptionMogishiken
             Case True
                 If frmMain.ButtonStart.Enabled = True Then
                     ButtonSaveOptions.Enabled = True
-                    Dim intDoubleclickeditemindex As Integer = CheckedListBoxText.SelectedIndex
-                    If intDoubleclickeditemindex = -1 Then
+                    If CheckedListBoxText.SelectedIndex = -1 Then
                         ButtonRemoveOne.Enabled = False
                         ButtonRemoveAll.Enabled = False
                         Exit Sub
@@ -957,8 +952,7 @@ Public Class DialogOptionMogishiken
             Case False
                 If frmMain.ButtonStart.Enabled = True Then
                     ButtonSaveOptions.Enabled = True
-                    Dim intDoubleclickeditemindex As Integer = CheckedListBoxText.SelectedIndex
-                    If intDoubleclickeditemindex = -1 Then
+                    If CheckedListBoxText.SelectedIndex = -1 Then
                         ButtonRemoveOne.Enabled = False
                         ButtonRemoveAll.Enabled = False
                         Exit Sub
