@@ -876,16 +876,16 @@ End Module
 Partial Module Module_Ton2Dokushu
 
     ''' <summary>各オプションの有効！</summary>
-    Public BlOptionEnglish(49) As Boolean
-    Public BlOptionJapanese(68) As Boolean
+    Public BlOptionEnglish(ENGLISH_MAX_LETTERS) As Boolean
+    Public BlOptionJapanese(JAPANESE_MAX_LETTERS) As Boolean
 
-    Public LngSampling As Long = 8000
+    Public LngSampling As Long = WAVE_SAMPLING
     ''' <summary>
     ''' Built from the startup folder when the module is first used.
     ''' </summary>
     Public StrWaveFilePath As String = System.Windows.Forms.Application.StartupPath & "\Sound\CompletedSound.wav"
 
-    Public IntNumberUserChoseLetter(49) As Integer
+    Public IntNumberUserChoseLetter(ENGLISH_MAX_LETTERS) As Integer
     Public StrHisMessageSecondBuffer(19) As String
     Public StrHisMessageCodeBuffer(19) As String
     Public DateHisMessageTimeSecondBuffer(19) As Date
@@ -901,7 +901,7 @@ Partial Module Module_Ton2Dokushu
     Public IntMogisikenTextCwTone(9) As Object
     Public IntMogisikenTextCwSpeed(9) As Object
 
-    Public IntNumberUserChoseLetterJpn(68) As Object
+    Public IntNumberUserChoseLetterJpn(JAPANESE_MAX_LETTERS) As Object
 
     '模擬試験モード用_和文
     Public StrFilePathMogisikenWabun(9) As String
@@ -1009,7 +1009,7 @@ Partial Module Module_Ton2Dokushu
                     Exit Select
                 End Try
 
-                StrOptionBuffer2 = New String(OPTION_JPN_N - 1) {} '==項目数を設定。
+                StrOptionBuffer2 = New String(OPTIONS_ENG_MAX) {} '==項目数を設定。
                 IntCountUserChoseLetters = 0
                 For Each StrOptionData In StrOptionBuffer
                     StrOptionBuffer2(IntElement) = StrOptionData
@@ -1018,7 +1018,7 @@ Partial Module Module_Ton2Dokushu
                     ' line without "=" is kept whole, since InStr returns 0.
                     StrOptionBuffer2(IntElement) = Mid(StrOptionBuffer2(IntElement), IntSampCounter1 + 1)
                     Select Case IntElement
-                        Case 0 '日本語・英語選択
+                        Case OPTION_ENG_OR_JP '日本語・英語選択
                             ' The language line is applied only on first boot; otherwise the
                             ' current language is kept.
                             If bl1stboot = True Then
@@ -1027,9 +1027,9 @@ Partial Module Module_Ton2Dokushu
                                 BlOptionSelectedEnglishCw = CBool(StrOptionBuffer2(IntElement))
                                 frmMain.PlEnglishJapaneseFormItemsChange(BlOptionSelectedEnglishCw, True)
                             End If
-                        Case 1 '範囲
+                        Case OPTION_ENG_RANGE '範囲
                             StrOptionRange = StrOptionBuffer2(IntElement)
-                        Case 2 'Pモード
+                        Case OPTION_ENG_PMODE 'Pモード
                             IntOptionPmode = CInt(StrOptionBuffer2(IntElement))
                             ' A value outside 1 to 4 leaves the radio buttons as they are. The
                             ' same holds for the send mode and the text select mode below.
@@ -1043,20 +1043,20 @@ Partial Module Module_Ton2Dokushu
                                 Case 4 '模擬試験モード
                                     frmMain.RadioButtonMogishiken.Checked = True
                             End Select
-                        Case 3 'i押下時に答え表示
+                        Case OPTION_ENG_IKEY 'i押下時に答え表示
                             BlOptionIKey = CBool(StrOptionBuffer2(IntElement))
-                        Case 4 '一文字受信の制限
+                        Case OPTION_ENG_LIMIT '一文字受信の制限
                             IntOptionLimit = CInt(StrOptionBuffer2(IntElement))
                             ' NumericUpDown, TrackBar and ComboBox values outside the control's
                             ' range throw. The saved values must lie within the ranges set on
                             ' those controls.
                             frmMain.NumericUpDown1MojijushinLimit.Value = IntOptionLimit
-                        Case 5 'リスト表示
+                        Case OPTION_ENG_LIST 'リスト表示
                             BlOptionList = CBool(StrOptionBuffer2(IntElement))
-                        Case 6 '模擬試験メニュー
+                        Case OPTION_ENG_EXAMMODE '模擬試験メニュー
                             IntOptionExamMode = CInt(StrOptionBuffer2(IntElement))
                             frmMain.ComboBoxMogishikenMenu.SelectedIndex = IntOptionExamMode
-                        Case 7 '送信方式
+                        Case OPTION_ENG_TXMODE '送信方式
                             IntOptionTxMode = CInt(StrOptionBuffer2(IntElement))
                             Select Case IntOptionTxMode
                                 Case 1 'A1A
@@ -1066,46 +1066,46 @@ Partial Module Module_Ton2Dokushu
                                 Case 3 'VOIP
                                     frmMain.RadioButtonVoip.Checked = True
                             End Select
-                        Case 8 'トーン周波数
+                        Case OPTION_ENG_TONE 'トーン周波数
                             IntOptionTone = CInt(StrOptionBuffer2(IntElement))
                             frmMain.NumericUpDownToneFreq.Value = IntOptionTone
-                        Case 9 '速度
+                        Case OPTION_ENG_SPEED '速度
                             IntOptionSpeed = CInt(StrOptionBuffer2(IntElement))
                             frmMain.NumericUpDownSpeed.Value = IntOptionSpeed
                             ' IntDot is derived from the loaded speed so the dot length matches
                             ' it.
                             IntDot = CInt(ConvCwSpeedToDotLength(IntOptionSpeed))
-                        Case 10 '模擬試験の受信時間
+                        Case OPTION_ENG_EXAMTIME '模擬試験の受信時間
                             IntOptionExamTime = CInt(StrOptionBuffer2(IntElement))
                             frmMain.NumericUpDownMogishikenJushin.Value = IntOptionExamTime
-                        Case 11 '再生品質
+                        Case OPTION_ENG_QUALITY '再生品質
                             IntOptionQuality = CInt(StrOptionBuffer2(IntElement))
                             DialogOption.TrackBarSoundQuality.Value = IntOptionQuality
-                        Case 12 '音量
+                        Case OPTION_ENG_VOLUME '音量
                             IntOptionVolume = CInt(StrOptionBuffer2(IntElement))
                             DialogOption.TrackBarSoundVolume.Value = IntOptionVolume
-                        Case 13 '範囲下限
+                        Case OPTION_ENG_LOWER '範囲下限
                             IntOptionLower = CInt(StrOptionBuffer2(IntElement))
                             DialogOption.NumericUpDownLowerBound.Value = IntOptionLower
-                        Case 14 '範囲上限
+                        Case OPTION_ENG_UPPER '範囲上限
                             IntOptionUpper = CInt(StrOptionBuffer2(IntElement))
                             DialogOption.NumericUpDownUpperBound.Value = IntOptionUpper
-                        Case 15 '反復回数
+                        Case OPTION_ENG_REPEAT '反復回数
                             IntOptionRepeat = CInt(StrOptionBuffer2(IntElement))
                             DialogOption.NumericUpDownCwPlayTimes.Value = IntOptionRepeat
-                        Case 16 '間隔
+                        Case OPTION_ENG_SPACE '間隔
                             IntOptionSpace = CInt(StrOptionBuffer2(IntElement))
                             DialogOption.NumericUpDownCwSpace.Value = IntOptionSpace
-                        Case 17 'A1AのCOMポート
+                        Case OPTION_ENG_A1APORT 'A1AのCOMポート
                             StrOptionA1aPort = StrOptionBuffer2(IntElement)
                             DialogOption.ComboBoxA1aCom.Text = StrOptionA1aPort
-                        Case 18 'F2AのCOMポート
+                        Case OPTION_ENG_F2APORT 'F2AのCOMポート
                             StrOptionF2aPort = StrOptionBuffer2(IntElement)
                             DialogOption.ComboBoxF2aCom.Text = StrOptionF2aPort
-                        Case 19 'ミニサイズウィンドウ
+                        Case OPTION_ENG_MINISIZE 'ミニサイズウィンドウ
                             BlOptionMiniSizeWindow = CBool(StrOptionBuffer2(IntElement))
                             frmMain.ミニサイズウィンドウWToolStripMenuItem.Checked = BlOptionMiniSizeWindow
-                        Case 20 '英文選択モード
+                        Case OPTION_ENG_TEXTMODE '英文選択モード
                             IntOptionEnglishTextSelectMode = CInt(StrOptionBuffer2(IntElement))
                             Select Case IntOptionEnglishTextSelectMode
                                 Case 1 'ランダム
@@ -1113,7 +1113,7 @@ Partial Module Module_Ton2Dokushu
                                 Case 2 '自己選択
                                     DialogOption.RadioButtonSelfSelect.Checked = True
                             End Select
-                        Case 21 'スタート・エンド符号の自動付加
+                        Case OPTION_ENG_AUTOADD 'スタート・エンド符号の自動付加
                             BlOptionAutoAddStartEndCode = CBool(StrOptionBuffer2(IntElement))
                             DialogOptionMogishiken.CheckBoxAutoAddStartEndCode.Checked = BlOptionAutoAddStartEndCode
                         Case Else '各オプションの有効！
@@ -1129,7 +1129,7 @@ Partial Module Module_Ton2Dokushu
                             End If
                     End Select
                     IntElement += 1 '==項目数を設定。
-                    If IntElement = 71 Then Exit For '==項目数を設定。
+                    If IntElement = OPTIONS_ENG_MAX + 1 Then Exit For '==項目数を設定。
                 Next StrOptionData
 
                 frmMain.CheckBoxHugoukakuninKeyOn.Checked = BlOptionIKey
@@ -1296,7 +1296,7 @@ Partial Module Module_Ton2Dokushu
 
         Select Case intSelectSaveOptions
             Case SETTING_KIHON
-                ReDim StrArray(OPTION_JPN_N - 1)
+                ReDim StrArray(OPTIONS_ENG_MAX)
 
                 ' The controls are read back into the module fields first, so after saving the
                 ' fields match the screen. The other fields are saved as they already stand. CType
@@ -1327,150 +1327,150 @@ Partial Module Module_Ton2Dokushu
                 Catch ex As Exception
                 End Try
 
-                For intLp = 0 To OPTION_JPN_N - 1
+                For intLp = 0 To OPTIONS_ENG_MAX
                     Select Case intLp
-                        Case 0
+                        Case OPTION_ENG_OR_JP
                             ' Booleans concatenate as "True" or "False".
                             StrArray(intLp) = "EorJ=" & BlOptionSelectedEnglishCw
-                        Case 1
+                        Case OPTION_ENG_RANGE
                             StrArray(intLp) = "RANGE=" & StrOptionRange
-                        Case 2
+                        Case OPTION_ENG_PMODE
                             StrArray(intLp) = "PMODE=" & IntOptionPmode
-                        Case 3
+                        Case OPTION_ENG_IKEY
                             StrArray(intLp) = "IKEY=" & BlOptionIKey
-                        Case 4
+                        Case OPTION_ENG_LIMIT
                             StrArray(intLp) = "LIMIT=" & IntOptionLimit
-                        Case 5
+                        Case OPTION_ENG_LIST
                             StrArray(intLp) = "LIST=" & BlOptionList
-                        Case 6
+                        Case OPTION_ENG_EXAMMODE
                             StrArray(intLp) = "EXAMMODE=" & IntOptionExamMode
-                        Case 7
+                        Case OPTION_ENG_TXMODE
                             StrArray(intLp) = "TXMODE=" & IntOptionTxMode
-                        Case 8
+                        Case OPTION_ENG_TONE
                             StrArray(intLp) = "TONE=" & IntOptionTone
-                        Case 9
+                        Case OPTION_ENG_SPEED
                             StrArray(intLp) = "SPEED=" & IntOptionSpeed
-                        Case 10
+                        Case OPTION_ENG_EXAMTIME
                             StrArray(intLp) = "EXAMTIME=" & IntOptionExamTime
-                        Case 11
+                        Case OPTION_ENG_QUALITY
                             StrArray(intLp) = "QUALITY=" & IntOptionQuality
-                        Case 12
+                        Case OPTION_ENG_VOLUME
                             StrArray(intLp) = "VOLUME=" & IntOptionVolume
-                        Case 13
+                        Case OPTION_ENG_LOWER
                             StrArray(intLp) = "LOWER=" & IntOptionLower
-                        Case 14
+                        Case OPTION_ENG_UPPER
                             StrArray(intLp) = "UPPER=" & IntOptionUpper
-                        Case 15
+                        Case OPTION_ENG_REPEAT
                             StrArray(intLp) = "REPEAT=" & IntOptionRepeat
-                        Case 16
+                        Case OPTION_ENG_SPACE
                             StrArray(intLp) = "SPACE=" & IntOptionSpace
-                        Case 17
+                        Case OPTION_ENG_A1APORT
                             StrArray(intLp) = "A1APORT=" & StrOptionA1aPort
-                        Case 18
+                        Case OPTION_ENG_F2APORT
                             StrArray(intLp) = "F2APORT=" & StrOptionF2aPort
-                        Case 19
+                        Case OPTION_ENG_MINISIZE
                             StrArray(intLp) = "MINISIZE=" & BlOptionMiniSizeWindow
-                        Case 20
+                        Case OPTION_ENG_TEXTMODE
                             StrArray(intLp) = "TMODE=" & IntOptionEnglishTextSelectMode
-                        Case 21
+                        Case OPTION_ENG_AUTOADD
                             StrArray(intLp) = "AUTOADD=" & BlOptionAutoAddStartEndCode
-                        Case 22
+                        Case OPTION_ENGLISH_A
                             StrArray(intLp) = "A=" & BlOptionEnglish(intLp - 21)
-                        Case 23
+                        Case OPTION_ENGLISH_B
                             StrArray(intLp) = "B=" & BlOptionEnglish(intLp - 21)
-                        Case 24
+                        Case OPTION_ENGLISH_C
                             StrArray(intLp) = "C=" & BlOptionEnglish(intLp - 21)
-                        Case 25
+                        Case OPTION_ENGLISH_D
                             StrArray(intLp) = "D=" & BlOptionEnglish(intLp - 21)
-                        Case 26
+                        Case OPTION_ENGLISH_E
                             StrArray(intLp) = "E=" & BlOptionEnglish(intLp - 21)
-                        Case 27
+                        Case OPTION_ENGLISH_F
                             StrArray(intLp) = "F=" & BlOptionEnglish(intLp - 21)
-                        Case 28
+                        Case OPTION_ENGLISH_G
                             StrArray(intLp) = "G=" & BlOptionEnglish(intLp - 21)
-                        Case 29
+                        Case OPTION_ENGLISH_H
                             StrArray(intLp) = "H=" & BlOptionEnglish(intLp - 21)
-                        Case 30
+                        Case OPTION_ENGLISH_I
                             StrArray(intLp) = "I=" & BlOptionEnglish(intLp - 21)
-                        Case 31
+                        Case OPTION_ENGLISH_J
                             StrArray(intLp) = "J=" & BlOptionEnglish(intLp - 21)
-                        Case 32
+                        Case OPTION_ENGLISH_K
                             StrArray(intLp) = "K=" & BlOptionEnglish(intLp - 21)
-                        Case 33
+                        Case OPTION_ENGLISH_L
                             StrArray(intLp) = "L=" & BlOptionEnglish(intLp - 21)
-                        Case 34
+                        Case OPTION_ENGLISH_M
                             StrArray(intLp) = "M=" & BlOptionEnglish(intLp - 21)
-                        Case 35
+                        Case OPTION_ENGLISH_N
                             StrArray(intLp) = "N=" & BlOptionEnglish(intLp - 21)
-                        Case 36
+                        Case OPTION_ENGLISH_O
                             StrArray(intLp) = "O=" & BlOptionEnglish(intLp - 21)
-                        Case 37
+                        Case OPTION_ENGLISH_P
                             StrArray(intLp) = "P=" & BlOptionEnglish(intLp - 21)
-                        Case 38
+                        Case OPTION_ENGLISH_Q
                             StrArray(intLp) = "Q=" & BlOptionEnglish(intLp - 21)
-                        Case 39
+                        Case OPTION_ENGLISH_R
                             StrArray(intLp) = "R=" & BlOptionEnglish(intLp - 21)
-                        Case 40
+                        Case OPTION_ENGLISH_S
                             StrArray(intLp) = "S=" & BlOptionEnglish(intLp - 21)
-                        Case 41
+                        Case OPTION_ENGLISH_T
                             StrArray(intLp) = "T=" & BlOptionEnglish(intLp - 21)
-                        Case 42
+                        Case OPTION_ENGLISH_U
                             StrArray(intLp) = "U=" & BlOptionEnglish(intLp - 21)
-                        Case 43
+                        Case OPTION_ENGLISH_V
                             StrArray(intLp) = "V=" & BlOptionEnglish(intLp - 21)
-                        Case 44
+                        Case OPTION_ENGLISH_W
                             StrArray(intLp) = "W=" & BlOptionEnglish(intLp - 21)
-                        Case 45
+                        Case OPTION_ENGLISH_X
                             StrArray(intLp) = "X=" & BlOptionEnglish(intLp - 21)
-                        Case 46
+                        Case OPTION_ENGLISH_Y
                             StrArray(intLp) = "Y=" & BlOptionEnglish(intLp - 21)
-                        Case 47
+                        Case OPTION_ENGLISH_Z
                             StrArray(intLp) = "Z=" & BlOptionEnglish(intLp - 21)
-                        Case 48
+                        Case OPTION_ENGLISH_1
                             StrArray(intLp) = "1=" & BlOptionEnglish(intLp - 21)
-                        Case 49
+                        Case OPTION_ENGLISH_2
                             StrArray(intLp) = "2=" & BlOptionEnglish(intLp - 21)
-                        Case 50
+                        Case OPTION_ENGLISH_3
                             StrArray(intLp) = "3=" & BlOptionEnglish(intLp - 21)
-                        Case 51
+                        Case OPTION_ENGLISH_4
                             StrArray(intLp) = "4=" & BlOptionEnglish(intLp - 21)
-                        Case 52
+                        Case OPTION_ENGLISH_5
                             StrArray(intLp) = "5=" & BlOptionEnglish(intLp - 21)
-                        Case 53
+                        Case OPTION_ENGLISH_6
                             StrArray(intLp) = "6=" & BlOptionEnglish(intLp - 21)
-                        Case 54
+                        Case OPTION_ENGLISH_7
                             StrArray(intLp) = "7=" & BlOptionEnglish(intLp - 21)
-                        Case 55
+                        Case OPTION_ENGLISH_8
                             StrArray(intLp) = "8=" & BlOptionEnglish(intLp - 21)
-                        Case 56
+                        Case OPTION_ENGLISH_9
                             StrArray(intLp) = "9=" & BlOptionEnglish(intLp - 21)
-                        Case 57
+                        Case OPTION_ENGLISH_0
                             StrArray(intLp) = "0=" & BlOptionEnglish(intLp - 21)
-                        Case 58
+                        Case OPTION_ENGLISH_PERIOD
                             StrArray(intLp) = "Period=" & BlOptionEnglish(intLp - 21)
-                        Case 59
+                        Case OPTION_ENGLISH_COMMA
                             StrArray(intLp) = "Comma=" & BlOptionEnglish(intLp - 21)
-                        Case 60
+                        Case OPTION_ENGLISH_QUESTION
                             StrArray(intLp) = "Question=" & BlOptionEnglish(intLp - 21)
-                        Case 61
+                        Case OPTION_ENGLISH_SLASH
                             StrArray(intLp) = "Slash=" & BlOptionEnglish(intLp - 21)
-                        Case 62
+                        Case OPTION_ENGLISH_LEFT_PARENTHESIS
                             StrArray(intLp) = "Left_Parenthesis=" & BlOptionEnglish(intLp - 21)
-                        Case 63
+                        Case OPTION_ENGLISH_RIGHT_PARENTHESIS
                             StrArray(intLp) = "Right_Parenthesis=" & BlOptionEnglish(intLp - 21)
-                        Case 64
+                        Case OPTION_ENGLISH_EQUAL
                             StrArray(intLp) = "Equal=" & BlOptionEnglish(intLp - 21)
-                        Case 65
+                        Case OPTION_ENGLISH_PLUSS
                             StrArray(intLp) = "Pluss=" & BlOptionEnglish(intLp - 21)
-                        Case 66
+                        Case OPTION_ENGLISH_MINUS
                             StrArray(intLp) = "Minus=" & BlOptionEnglish(intLp - 21)
-                        Case 67
+                        Case OPTION_ENGLISH_SUSPENSION_POINTS
                             StrArray(intLp) = "Suspension_Points=" & BlOptionEnglish(intLp - 21)
-                        Case 68
+                        Case OPTION_ENGLISH_QUOTATION_MARK
                             StrArray(intLp) = "Quotation_Mark=" & BlOptionEnglish(intLp - 21)
-                        Case 69
+                        Case OPTION_ENGLISH_AT_MARKER
                             StrArray(intLp) = "At_Marker=" & BlOptionEnglish(intLp - 21)
-                        Case 70
+                        Case OPTION_ENGLISH_CORRECTION
                             StrArray(intLp) = "Correction=" & BlOptionEnglish(intLp - 21)
                     End Select
 
@@ -1601,7 +1601,7 @@ Partial Module Module_Ton2Dokushu
                     Exit Select
                 End Try
                 ' Slots 0 to 91 receive lines.
-                ReDim FM2(91)
+                ReDim FM2(OPTIONS_JPN_MAX)
                 IntCountUserChoseJpLetters = 0
                 For Each strLine As String In FM1
                     FM2(i) = strLine
@@ -1618,12 +1618,12 @@ Partial Module Module_Ton2Dokushu
                                 BlOptionSelectedEnglishCw = CBool(FM2(i))
                                 frmMain.PlEnglishJapaneseFormItemsChange(BlOptionSelectedEnglishCw, True)
                             End If
-                        Case 1
+                        Case OPTION_JPN_RANGE
                             StrJpOptionRange = FM2(i)
-                        Case 2
+                        Case OPTION_JPN_PMODE
                             IntJpOptionPmode = CInt(FM2(i))
-                            ' A value outside 1 to 4 leaves the radio buttons as they are. Cases 7
-                            ' and 20 behave the same way for their own ranges.
+                            ' A value outside 1 to 4 leaves the radio buttons as they are. The TXMODE
+                            ' and TEXTMODE slots behave the same way for their own ranges.
                             Select Case IntJpOptionPmode
                                 Case 1
                                     frmMain.RadioButtonHugoulkakunin.Checked = True
@@ -1634,21 +1634,21 @@ Partial Module Module_Ton2Dokushu
                                 Case 4
                                     frmMain.RadioButtonMogishiken.Checked = True
                             End Select
-                        Case 3
+                        Case OPTION_JPN_IKEY
                             BlJpOptionIKey = CBool(FM2(i))
-                        Case 4
+                        Case OPTION_JPN_LIMIT
                             IntJpOptionLimit = CInt(FM2(i))
                             ' Setting a NumericUpDown, TrackBar or SelectedIndex outside the
                             ' control's range throws. CInt or CBool also throws on text that isn't
                             ' a number or boolean, so the file must hold values the controls
                             ' accept.
                             frmMain.NumericUpDown1MojijushinLimit.Value = IntJpOptionLimit
-                        Case 5
+                        Case OPTION_JPN_LIST
                             BlJpOptionList = CBool(FM2(i))
-                        Case 6
+                        Case OPTION_JPN_EXAMMODE
                             IntJpOptionExamMode = CInt(FM2(i))
                             frmMain.ComboBoxMogishikenMenu.SelectedIndex = IntJpOptionExamMode
-                        Case 7
+                        Case OPTION_JPN_TXMODE
                             IntJpOptionTxMode = CInt(FM2(i))
                             Select Case IntJpOptionTxMode
                                 Case 1
@@ -1658,46 +1658,46 @@ Partial Module Module_Ton2Dokushu
                                 Case 3
                                     frmMain.RadioButtonVoip.Checked = True
                             End Select
-                        Case 8
+                        Case OPTION_JPN_TONE
                             IntJpOptionTone = CInt(FM2(i))
                             frmMain.NumericUpDownToneFreq.Value = IntJpOptionTone
-                        Case 9
+                        Case OPTION_JPN_SPEED
                             IntJpOptionSpeed = CInt(FM2(i))
                             frmMain.NumericUpDownSpeed.Value = IntJpOptionSpeed
                             ' This is recomputed here so the dot length always follows the loaded
                             ' speed.
                             IntDot = CInt(ConvCwSpeedToDotLength(CStr(IntJpOptionSpeed)))
-                        Case 10
+                        Case OPTION_JPN_EXAMTIME
                             IntJpOptionExamTime = CInt(FM2(i))
                             frmMain.NumericUpDownMogishikenJushin.Value = IntJpOptionExamTime
-                        Case 11
+                        Case OPTION_JPN_QUALITY
                             IntJpOptionQuality = CInt(FM2(i))
                             DialogOption.TrackBarSoundQuality.Value = IntJpOptionQuality
-                        Case 12
+                        Case OPTION_JPN_VOLUME
                             IntJpOptionVolume = CInt(FM2(i))
                             DialogOption.TrackBarSoundVolume.Value = IntJpOptionVolume
-                        Case 13
+                        Case OPTION_JPN_LOWER
                             IntJpOptionLower = CInt(FM2(i))
                             DialogOption.NumericUpDownLowerBound.Value = IntJpOptionLower
-                        Case 14
+                        Case OPTION_JPN_UPPER
                             IntJpOptionUpper = CInt(FM2(i))
                             DialogOption.NumericUpDownUpperBound.Value = IntJpOptionUpper
-                        Case 15
+                        Case OPTION_JPN_REPEAT
                             IntJpOptionRepeat = CInt(FM2(i))
                             DialogOption.NumericUpDownCwPlayTimes.Value = IntJpOptionRepeat
-                        Case 16
+                        Case OPTION_JPN_SPACE
                             IntJpOptionSpace = CInt(FM2(i))
                             DialogOption.NumericUpDownCwSpace.Value = IntJpOptionSpace
-                        Case 17
+                        Case OPTION_JPN_A1APORT
                             StrJpOptionA1aPort = CStr(FM2(i))
                             DialogOption.ComboBoxA1aCom.Text = StrJpOptionA1aPort
-                        Case 18
+                        Case OPTION_JPN_F2APORT
                             StrJpOptionF2aPort = CStr(FM2(i))
                             DialogOption.ComboBoxF2aCom.Text = StrJpOptionF2aPort
-                        Case 19
+                        Case OPTION_JPN_MINISIZE
                             BlJpOptionMiniSizeWindow = CBool(FM2(i))
                             frmMain.ミニサイズウィンドウWToolStripMenuItem.Checked = BlJpOptionMiniSizeWindow
-                        Case 20
+                        Case OPTION_JPN_TEXTMODE
                             IntOptionJapaneseTextSelectMode = CInt(FM2(i))
                             Select Case IntOptionJapaneseTextSelectMode
                                 Case 1
@@ -1705,13 +1705,13 @@ Partial Module Module_Ton2Dokushu
                                 Case 2
                                     DialogOption.RadioButtonSelfSelect.Checked = True
                             End Select
-                        Case 21
+                        Case OPTION_JPN_AUTOADD
                             BlOptionJpAutoAddStartEndCode = CBool(FM2(i))
                             DialogOptionMogishiken.CheckBoxAutoAddStartEndCode.Checked = BlOptionJpAutoAddStartEndCode
-                        Case 22
+                        Case OPTION_JPN_PDAKUTENHANDAKUTEN
                             BlJpOptionPracticeDakutenHandakuten = CBool(FM2(i))
                             frmMain.CheckBoxPracticeDakutenHandakuten.Checked = BlJpOptionPracticeDakutenHandakuten
-                        Case 23
+                        Case OPTION_JPN_PYIYE
                             BlJpOptionPracticeYiYe = CBool(FM2(i))
                             frmMain.CheckBoxPracticeYiYe.Checked = BlJpOptionPracticeYiYe
                         Case Else
@@ -1729,7 +1729,7 @@ Partial Module Module_Ton2Dokushu
                     End Select
                     i += 1
                     ' Lines after the 92nd are ignored.
-                    If i = 92 Then Exit For
+                    If i = OPTIONS_JPN_MAX + 1 Then Exit For
                 Next
 
                 ' These are applied once after the loop, so they run with every value in the file
@@ -1978,7 +1978,7 @@ Partial Module Module_Ton2Dokushu
         Dim i As Integer
         ' One slot per line of the main settings file, so slots 0 to 91 must match the range of
         ' the loop below.
-        Dim StrSaveOptions(91) As String
+        Dim StrSaveOptions(OPTIONS_JPN_MAX) As String
         Select Case intSelectSaveOptions
             Case SETTING_JP_KIHON
                 '以下、 IntJpOptionTone, IntJpOptionSpeed の二つの
@@ -2015,191 +2015,191 @@ Partial Module Module_Ton2Dokushu
                 End Try
                 ' Line order in the file follows i. Only the key before "=" names the value, so
                 ' changing the key text changes what the file holds.
-                For i = 0 To 91
+                For i = 0 To OPTIONS_JPN_MAX
                     Select Case i
                         Case 0
                             StrSaveOptions(i) = "EorJ=" & CStr(BlOptionSelectedEnglishCw)
-                        Case 1
+                        Case OPTION_JPN_RANGE
                             StrSaveOptions(i) = "RANGE=" & StrJpOptionRange
-                        Case 2
+                        Case OPTION_JPN_PMODE
                             StrSaveOptions(i) = "PMODE=" & CStr(IntJpOptionPmode)
-                        Case 3
+                        Case OPTION_JPN_IKEY
                             StrSaveOptions(i) = "IKEY=" & CStr(BlJpOptionIKey)
-                        Case 4
+                        Case OPTION_JPN_LIMIT
                             StrSaveOptions(i) = "LIMIT=" & CStr(IntJpOptionLimit)
-                        Case 5
+                        Case OPTION_JPN_LIST
                             StrSaveOptions(i) = "LIST=" & CStr(BlJpOptionList)
-                        Case 6
+                        Case OPTION_JPN_EXAMMODE
                             StrSaveOptions(i) = "EXAMMODE=" & CStr(IntJpOptionExamMode)
-                        Case 7
+                        Case OPTION_JPN_TXMODE
                             StrSaveOptions(i) = "TXMODE=" & CStr(IntJpOptionTxMode)
-                        Case 8
+                        Case OPTION_JPN_TONE
                             StrSaveOptions(i) = "TONE=" & CStr(IntJpOptionTone)
-                        Case 9
+                        Case OPTION_JPN_SPEED
                             StrSaveOptions(i) = "SPEED=" & CStr(IntJpOptionSpeed)
-                        Case 10
+                        Case OPTION_JPN_EXAMTIME
                             StrSaveOptions(i) = "EXAMTIME=" & CStr(IntJpOptionExamTime)
-                        Case 11
+                        Case OPTION_JPN_QUALITY
                             StrSaveOptions(i) = "QUALITY=" & CStr(IntJpOptionQuality)
-                        Case 12
+                        Case OPTION_JPN_VOLUME
                             StrSaveOptions(i) = "VOLUME=" & CStr(IntJpOptionVolume)
-                        Case 13
+                        Case OPTION_JPN_LOWER
                             StrSaveOptions(i) = "LOWER=" & CStr(IntJpOptionLower)
-                        Case 14
+                        Case OPTION_JPN_UPPER
                             StrSaveOptions(i) = "UPPER=" & CStr(IntJpOptionUpper)
-                        Case 15
+                        Case OPTION_JPN_REPEAT
                             StrSaveOptions(i) = "REPEAT=" & CStr(IntJpOptionRepeat)
-                        Case 16
+                        Case OPTION_JPN_SPACE
                             StrSaveOptions(i) = "SPACE=" & CStr(IntJpOptionSpace)
-                        Case 17
+                        Case OPTION_JPN_A1APORT
                             StrSaveOptions(i) = "A1APORT=" & StrJpOptionA1aPort
-                        Case 18
+                        Case OPTION_JPN_F2APORT
                             StrSaveOptions(i) = "F2APORT=" & StrJpOptionF2aPort
-                        Case 19
+                        Case OPTION_JPN_MINISIZE
                             StrSaveOptions(i) = "MINISIZE=" & CStr(BlJpOptionMiniSizeWindow)
-                        Case 20
+                        Case OPTION_JPN_TEXTMODE
                             StrSaveOptions(i) = "TMODE=" & CStr(IntOptionJapaneseTextSelectMode)
-                        Case 21
+                        Case OPTION_JPN_AUTOADD
                             StrSaveOptions(i) = "AUTOADD=" & CStr(BlOptionJpAutoAddStartEndCode)
-                        Case 22
+                        Case OPTION_JPN_PDAKUTENHANDAKUTEN
                             StrSaveOptions(i) = "PDAKUTENHANDAKUTEN=" & CStr(BlJpOptionPracticeDakutenHandakuten)
-                        Case 23
+                        Case OPTION_JPN_PYIYE
                             StrSaveOptions(i) = "PYIYE=" & CStr(BlJpOptionPracticeYiYe)
-                        Case 24
+                        Case OPTION_JPN_A
                             StrSaveOptions(i) = "Jp_A=" & CStr(BlOptionJapanese(i - 23))
-                        Case 25
+                        Case OPTION_JPN_I
                             StrSaveOptions(i) = "Jp_I=" & CStr(BlOptionJapanese(i - 23))
-                        Case 26
+                        Case OPTION_JPN_U
                             StrSaveOptions(i) = "Jp_U=" & CStr(BlOptionJapanese(i - 23))
-                        Case 27
+                        Case OPTION_JPN_E
                             StrSaveOptions(i) = "Jp_E=" & CStr(BlOptionJapanese(i - 23))
-                        Case 28
+                        Case OPTION_JPN_O
                             StrSaveOptions(i) = "Jp_O=" & CStr(BlOptionJapanese(i - 23))
-                        Case 29
+                        Case OPTION_JPN_KA
                             StrSaveOptions(i) = "Jp_KA=" & CStr(BlOptionJapanese(i - 23))
-                        Case 30
+                        Case OPTION_JPN_KI
                             StrSaveOptions(i) = "Jp_KI=" & CStr(BlOptionJapanese(i - 23))
-                        Case 31
+                        Case OPTION_JPN_KU
                             StrSaveOptions(i) = "Jp_KU=" & CStr(BlOptionJapanese(i - 23))
-                        Case 32
+                        Case OPTION_JPN_KE
                             StrSaveOptions(i) = "Jp_KE=" & CStr(BlOptionJapanese(i - 23))
-                        Case 33
+                        Case OPTION_JPN_KO
                             StrSaveOptions(i) = "Jp_KO=" & CStr(BlOptionJapanese(i - 23))
-                        Case 34
+                        Case OPTION_JPN_SA
                             StrSaveOptions(i) = "Jp_SA=" & CStr(BlOptionJapanese(i - 23))
-                        Case 35
+                        Case OPTION_JPN_SHI
                             StrSaveOptions(i) = "Jp_SHI=" & CStr(BlOptionJapanese(i - 23))
-                        Case 36
+                        Case OPTION_JPN_SU
                             StrSaveOptions(i) = "Jp_SU=" & CStr(BlOptionJapanese(i - 23))
-                        Case 37
+                        Case OPTION_JPN_SE
                             StrSaveOptions(i) = "Jp_SE=" & CStr(BlOptionJapanese(i - 23))
-                        Case 38
+                        Case OPTION_JPN_SO
                             StrSaveOptions(i) = "Jp_SO=" & CStr(BlOptionJapanese(i - 23))
-                        Case 39
+                        Case OPTION_JPN_TA
                             StrSaveOptions(i) = "Jp_TA=" & CStr(BlOptionJapanese(i - 23))
-                        Case 40
+                        Case OPTION_JPN_CHI
                             StrSaveOptions(i) = "Jp_CHI=" & CStr(BlOptionJapanese(i - 23))
-                        Case 41
+                        Case OPTION_JPN_TSU
                             StrSaveOptions(i) = "Jp_TSU=" & CStr(BlOptionJapanese(i - 23))
-                        Case 42
+                        Case OPTION_JPN_TE
                             StrSaveOptions(i) = "Jp_TE=" & CStr(BlOptionJapanese(i - 23))
-                        Case 43
+                        Case OPTION_JPN_TO
                             StrSaveOptions(i) = "Jp_TO=" & CStr(BlOptionJapanese(i - 23))
-                        Case 44
+                        Case OPTION_JPN_NA
                             StrSaveOptions(i) = "Jp_NA=" & CStr(BlOptionJapanese(i - 23))
-                        Case 45
+                        Case OPTION_JPN_NI
                             StrSaveOptions(i) = "Jp_NI=" & CStr(BlOptionJapanese(i - 23))
-                        Case 46
+                        Case OPTION_JPN_NU
                             StrSaveOptions(i) = "Jp_NU=" & CStr(BlOptionJapanese(i - 23))
-                        Case 47
+                        Case OPTION_JPN_NE
                             StrSaveOptions(i) = "Jp_NE=" & CStr(BlOptionJapanese(i - 23))
-                        Case 48
+                        Case OPTION_JPN_NO
                             StrSaveOptions(i) = "Jp_NO=" & CStr(BlOptionJapanese(i - 23))
-                        Case 49
+                        Case OPTION_JPN_HA
                             StrSaveOptions(i) = "Jp_HA=" & CStr(BlOptionJapanese(i - 23))
-                        Case 50
+                        Case OPTION_JPN_HI
                             StrSaveOptions(i) = "Jp_HI=" & CStr(BlOptionJapanese(i - 23))
-                        Case 51
+                        Case OPTION_JPN_HU
                             StrSaveOptions(i) = "Jp_HU=" & CStr(BlOptionJapanese(i - 23))
-                        Case 52
+                        Case OPTION_JPN_HE
                             StrSaveOptions(i) = "Jp_HE=" & CStr(BlOptionJapanese(i - 23))
-                        Case 53
+                        Case OPTION_JPN_HO
                             StrSaveOptions(i) = "Jp_HO=" & CStr(BlOptionJapanese(i - 23))
-                        Case 54
+                        Case OPTION_JPN_MA
                             StrSaveOptions(i) = "Jp_MA=" & CStr(BlOptionJapanese(i - 23))
-                        Case 55
+                        Case OPTION_JPN_MI
                             StrSaveOptions(i) = "Jp_MI=" & CStr(BlOptionJapanese(i - 23))
-                        Case 56
+                        Case OPTION_JPN_MU
                             StrSaveOptions(i) = "Jp_MU=" & CStr(BlOptionJapanese(i - 23))
-                        Case 57
+                        Case OPTION_JPN_ME
                             StrSaveOptions(i) = "Jp_ME=" & CStr(BlOptionJapanese(i - 23))
-                        Case 58
+                        Case OPTION_JPN_MO
                             StrSaveOptions(i) = "Jp_MO=" & CStr(BlOptionJapanese(i - 23))
-                        Case 59
+                        Case OPTION_JPN_YA
                             StrSaveOptions(i) = "Jp_YA=" & CStr(BlOptionJapanese(i - 23))
-                        Case 60
+                        Case OPTION_JPN_YI
                             StrSaveOptions(i) = "Jp_YI=" & CStr(BlOptionJapanese(i - 23))
-                        Case 61
+                        Case OPTION_JPN_YU
                             StrSaveOptions(i) = "Jp_YU=" & CStr(BlOptionJapanese(i - 23))
-                        Case 62
+                        Case OPTION_JPN_YE
                             StrSaveOptions(i) = "Jp_YE=" & CStr(BlOptionJapanese(i - 23))
-                        Case 63
+                        Case OPTION_JPN_YO
                             StrSaveOptions(i) = "Jp_YO=" & CStr(BlOptionJapanese(i - 23))
-                        Case 64
+                        Case OPTION_JPN_RA
                             StrSaveOptions(i) = "Jp_RA=" & CStr(BlOptionJapanese(i - 23))
-                        Case 65
+                        Case OPTION_JPN_RI
                             StrSaveOptions(i) = "Jp_RI=" & CStr(BlOptionJapanese(i - 23))
-                        Case 66
+                        Case OPTION_JPN_RU
                             StrSaveOptions(i) = "Jp_RU=" & CStr(BlOptionJapanese(i - 23))
-                        Case 67
+                        Case OPTION_JPN_RE
                             StrSaveOptions(i) = "Jp_RE=" & CStr(BlOptionJapanese(i - 23))
-                        Case 68
+                        Case OPTION_JPN_RO
                             StrSaveOptions(i) = "Jp_RO=" & CStr(BlOptionJapanese(i - 23))
-                        Case 69
+                        Case OPTION_JPN_WA
                             StrSaveOptions(i) = "Jp_WA=" & CStr(BlOptionJapanese(i - 23))
-                        Case 70
+                        Case OPTION_JPN_WO
                             StrSaveOptions(i) = "Jp_WO=" & CStr(BlOptionJapanese(i - 23))
-                        Case 71
+                        Case OPTION_JPN_N
                             StrSaveOptions(i) = "Jp_N=" & CStr(BlOptionJapanese(i - 23))
-                        Case 72
+                        Case OPTION_JPN_DAKUTEN
                             StrSaveOptions(i) = "Jp_DAKUTEN=" & CStr(BlOptionJapanese(i - 23))
-                        Case 73
+                        Case OPTION_JPN_HANDAKUTEN
                             StrSaveOptions(i) = "Jp_HANDAKUTEN=" & CStr(BlOptionJapanese(i - 23))
-                        Case 74
+                        Case OPTION_JPN_1
                             StrSaveOptions(i) = "Jp_1=" & CStr(BlOptionJapanese(i - 23))
-                        Case 75
+                        Case OPTION_JPN_2
                             StrSaveOptions(i) = "Jp_2=" & CStr(BlOptionJapanese(i - 23))
-                        Case 76
+                        Case OPTION_JPN_3
                             StrSaveOptions(i) = "Jp_3=" & CStr(BlOptionJapanese(i - 23))
-                        Case 77
+                        Case OPTION_JPN_4
                             StrSaveOptions(i) = "Jp_4=" & CStr(BlOptionJapanese(i - 23))
-                        Case 78
+                        Case OPTION_JPN_5
                             StrSaveOptions(i) = "Jp_5=" & CStr(BlOptionJapanese(i - 23))
-                        Case 79
+                        Case OPTION_JPN_6
                             StrSaveOptions(i) = "Jp_6=" & CStr(BlOptionJapanese(i - 23))
-                        Case 80
+                        Case OPTION_JPN_7
                             StrSaveOptions(i) = "Jp_7=" & CStr(BlOptionJapanese(i - 23))
-                        Case 81
+                        Case OPTION_JPN_8
                             StrSaveOptions(i) = "Jp_8=" & CStr(BlOptionJapanese(i - 23))
-                        Case 82
+                        Case OPTION_JPN_9
                             StrSaveOptions(i) = "Jp_9=" & CStr(BlOptionJapanese(i - 23))
-                        Case 83
+                        Case OPTION_JPN_0
                             StrSaveOptions(i) = "Jp_0=" & CStr(BlOptionJapanese(i - 23))
-                        Case 84
+                        Case OPTION_JPN_CHOUON
                             StrSaveOptions(i) = "Jp_CHOUON=" & CStr(BlOptionJapanese(i - 23))
-                        Case 85
+                        Case OPTION_JPN_KUGIRITEN
                             StrSaveOptions(i) = "Jp_KUGIRITEN=" & CStr(BlOptionJapanese(i - 23))
-                        Case 86
+                        Case OPTION_JPN_DANRAKU
                             StrSaveOptions(i) = "Jp_DANRAKU=" & CStr(BlOptionJapanese(i - 23))
-                        Case 87
+                        Case OPTION_JPN_HAJIMEKAKKO
                             StrSaveOptions(i) = "Jp_HAJIMEKAKKO=" & CStr(BlOptionJapanese(i - 23))
-                        Case 88
+                        Case OPTION_JPN_OWARIKAKKO
                             StrSaveOptions(i) = "Jp_OWARIKAKKO=" & CStr(BlOptionJapanese(i - 23))
-                        Case 89
+                        Case OPTION_JPN_GIMONHU
                             StrSaveOptions(i) = "Jp_GIMONHU=" & CStr(BlOptionJapanese(i - 23))
-                        Case 90
+                        Case OPTION_JPN_HORE
                             StrSaveOptions(i) = "Jp_HORE=" & CStr(BlOptionJapanese(i - 23))
-                        Case 91
+                        Case OPTION_JPN_RATA
                             StrSaveOptions(i) = "Jp_RATA=" & CStr(BlOptionJapanese(i - 23))
                     End Select
                     ' Each line is written with its own append call and ends with a newline, so
@@ -3661,12 +3661,12 @@ Partial Module Module_Ton2Dokushu
             waveChar = Mid(str, i, 1)
             Select Case waveChar
                 Case "."
-                    zero = PlaySound(fileBufferDot(0), 0, &H4)
+                    zero = PlaySound(fileBufferDot(0), 0, SND_MEMORY)
                     ' With intDot = 100 this waits 30 after each tone, 200 for "+" and 400 for a
                     ' space, shorter gaps than PlPlaySoundBuffer uses.
                     Delay(intDot * 0.3)
                 Case "/"
-                    zero = PlaySound(fileBufferDash(0), 0, &H4)
+                    zero = PlaySound(fileBufferDash(0), 0, SND_MEMORY)
                     Delay(intDot * 0.3)
                 Case "+"
                     '無音
