@@ -1,10 +1,6 @@
 Option Strict Off
 Option Explicit On
 Imports System.IO
-Imports Microsoft.DirectX.DirectSound
-Imports VB = Microsoft.VisualBasic
-Imports System.Media
-Imports System.Timers
 
 Partial Module Module_Ton2Dokushu
 	
@@ -916,7 +912,6 @@ Partial Module Module_Ton2Dokushu
     ''' Writes only the language choice; the other options are stored in their own files.
     ''' </summary>
     Sub PlSaveBootOption()
-        Dim BlStart As Boolean = True
         Dim IntSetting As Integer
 
         Try
@@ -928,7 +923,7 @@ Partial Module Module_Ton2Dokushu
         Select Case BlOptionSelectedEnglishCw
             Case False
                 IntSetting = 2
-            Case BlStart
+            Case True
                 IntSetting = 1
         End Select
 
@@ -1689,10 +1684,10 @@ Partial Module Module_Ton2Dokushu
                             IntJpOptionSpace = CInt(FM2(i))
                             DialogOption.NumericUpDownCwSpace.Value = IntJpOptionSpace
                         Case OPTION_JPN_A1APORT
-                            StrJpOptionA1aPort = CStr(FM2(i))
+                            StrJpOptionA1aPort = FM2(i)
                             DialogOption.ComboBoxA1aCom.Text = StrJpOptionA1aPort
                         Case OPTION_JPN_F2APORT
-                            StrJpOptionF2aPort = CStr(FM2(i))
+                            StrJpOptionF2aPort = FM2(i)
                             DialogOption.ComboBoxF2aCom.Text = StrJpOptionF2aPort
                         Case OPTION_JPN_MINISIZE
                             BlJpOptionMiniSizeWindow = CBool(FM2(i))
@@ -2334,21 +2329,21 @@ Partial Module Module_Ton2Dokushu
         On Error Resume Next
         Dim intResult As Integer
         Dim intSpeed As Integer
-        Dim sngCharacterLen As Single
-        Dim sngDotLen As Single
-        Dim sngDotLenMs As Single
+        Dim sngWordsPerMinute As Single
+        Dim sngDotsPerMinute As Single
+        Dim sngDotsPerSecond As Single
         intSpeed = CInt(strSpeed)
         ' Five letters count as one word. For example, 100 letters per minute gives 20 words per
         ' minute.
-        sngCharacterLen = intSpeed / 5 'calculate the length of one character
+        sngWordsPerMinute = intSpeed / 5 'calculate the length of one character
         ' Each word is taken as 50 dot units. For example, 20 words per minute gives 1000 dots per
         ' minute.
-        sngDotLen = sngCharacterLen * 50 'calculate the len of one character dot unit, avarage = 50, 1->Space 2->"." 4->"-" 1->Space 2->"." 1->Space 1*50=50
-        ' This value is dots per second, not milliseconds. For example, 1000 / 60 is about 16.67.
-        sngDotLenMs = sngDotLen / 60 'convert to ms
+        sngDotsPerMinute = sngWordsPerMinute * 50 'calculate the len of one character dot unit, avarage = 50, 1->Space 2->"." 4->"-" 1->Space 2->"." 1->Space 1*50=50
+        ' For example, 1000 / 60 is about 16.67.
+        sngDotsPerSecond = sngDotsPerMinute / 60
         ' One second divided by dots per second gives one dot in milliseconds. For example, 1000 /
         ' 16.67 is 60 ms. Assigning to an Integer rounds the Single to the nearest whole number.
-        intResult = 1000 / sngDotLenMs 'convert to spd
+        intResult = 1000 / sngDotsPerSecond 'convert to spd
         ConvCwSpeedToDotLength = intResult
     End Function
 
@@ -3655,18 +3650,18 @@ Partial Module Module_Ton2Dokushu
         ' ignored.
         Dim i As Integer
         Dim waveChar As String
-        Dim zero As Object
+        Dim objResult As Object
 
         For i = 1 To Len(str)
             waveChar = Mid(str, i, 1)
             Select Case waveChar
                 Case "."
-                    zero = PlaySound(fileBufferDot(0), 0, SND_MEMORY)
+                    objResult = PlaySound(fileBufferDot(0), 0, SND_MEMORY)
                     ' With intDot = 100 this waits 30 after each tone, 200 for "+" and 400 for a
                     ' space, shorter gaps than PlPlaySoundBuffer uses.
                     Delay(intDot * 0.3)
                 Case "/"
-                    zero = PlaySound(fileBufferDash(0), 0, SND_MEMORY)
+                    objResult = PlaySound(fileBufferDash(0), 0, SND_MEMORY)
                     Delay(intDot * 0.3)
                 Case "+"
                     '無音
@@ -5012,7 +5007,7 @@ Partial Module Module_Ton2Dokushu
         Dim IntWait As Integer
         Dim i2 As Integer
         Dim i3 As Integer
-        Dim s, t, z As String
+        Dim StrTempAdd, StrTemp As String
         Dim IntRandomCount As Integer 'ランダムな数
         Dim IntRandomCount2 As Integer 'ランダムな数
         Dim n As Integer
@@ -5030,7 +5025,7 @@ Partial Module Module_Ton2Dokushu
             ' The Xor chain acts as Or because only one test can be true. Mode 3 adds the start
             ' code only when BlOptionAutoAddStartEndCode is set.
             If (intMode = 0) Xor (intMode = 1) Xor (intMode = 2) Xor ((intMode = 3) And (BlOptionAutoAddStartEndCode = True)) Then
-                s = "HR HR = "
+                StrTempAdd = "HR HR = "
             End If
 
             Select Case intMode
@@ -5038,14 +5033,14 @@ Partial Module Module_Ton2Dokushu
                     ' The group and budget rules match PlMakeWaveMogishiken, e.g. a budget of 75
                     ' gives 60 characters.
                     Do
-                        t = t + frmMain.PlRandomCW(strWordsRange, intSpeed, intToneFreq)
+                        StrTemp = StrTemp + frmMain.PlRandomCW(strWordsRange, intSpeed, intToneFreq)
                         n = n + 1
                         If n = IntWait Or n Mod 5 = 0 Or Module_Ton2Dokushu.FlagStopButton_On = True Then
                             If Module_Ton2Dokushu.FlagStopButton_On = True Then
                                 Exit Function
                             End If
                             If n Mod 5 = 0 Then
-                                t = t + " "
+                                StrTemp = StrTemp + " "
                                 IntWait -= 1
                                 i2 += 1
                                 If i2 = 3 Then
@@ -5059,11 +5054,11 @@ Partial Module Module_Ton2Dokushu
                         End If
                     Loop
                     If n Mod 5 <> 0 Then
-                        t = t + " "
+                        StrTemp = StrTemp + " "
                     End If
-                    t = Trim(t)
-                    s = s + t + " +"
-                    PlMakeMogishiken = s
+                    StrTemp = Trim(StrTemp)
+                    StrTempAdd = StrTempAdd + StrTemp + " +"
+                    PlMakeMogishiken = StrTempAdd
 
                 Case 1 'elseif 終了条件が（文字数）なら
                     Do
@@ -5073,7 +5068,7 @@ Partial Module Module_Ton2Dokushu
                         Randomize(IntRandomCount2)  'ランダムシードをもう一度セットする
                         IntRandomCount = CInt(Int((IntOptionUpper - IntOptionLower + 1) * Rnd() + IntOptionLower))
                         Do
-                            t = t + frmMain.PlRandomCW(strWordsRange, intSpeed, intToneFreq)
+                            StrTemp = StrTemp + frmMain.PlRandomCW(strWordsRange, intSpeed, intToneFreq)
                             i2 = i2 + 1
                             n = n + 1
                         Loop Until i2 = IntRandomCount Or n >= IntWait Or Module_Ton2Dokushu.FlagStopButton_On = True
@@ -5081,7 +5076,7 @@ Partial Module Module_Ton2Dokushu
                             Exit Function
                         End If
                         If i2 = IntRandomCount Then
-                            t = t + " "
+                            StrTemp = StrTemp + " "
                             n = n + 1
                             i2 = 0
                             i3 = i3 + 1
@@ -5091,9 +5086,9 @@ Partial Module Module_Ton2Dokushu
                             End If
                         End If
                     Loop Until n >= IntWait
-                    t = Trim(t)
-                    s = s + t + " +"
-                    PlMakeMogishiken = s
+                    StrTemp = Trim(StrTemp)
+                    StrTempAdd = StrTempAdd + StrTemp + " +"
+                    PlMakeMogishiken = StrTempAdd
 
                 Case 2 'elseif 終了条件が（ワード数）なら
                     Do
@@ -5101,21 +5096,21 @@ Partial Module Module_Ton2Dokushu
                         IntRandomCount2 = CInt(Int(10000 * Rnd() + 1))
                         Randomize(IntRandomCount2)  'ランダムシードをもう一度セットする
                         IntRandomCount = CInt(Int(Module_Ton2Dokushu.IntMaxInputLines * Rnd() + 0))
-                        t = t & Module_Ton2Dokushu.StrExamWord(IntRandomCount)
+                        StrTemp = StrTemp & Module_Ton2Dokushu.StrExamWord(IntRandomCount)
                         i3 = i3 + 1
                         If i3 = 3 Then
                             IntWait = IntWait - 1
                             i3 = 0
                         End If
-                        t = t & " "
+                        StrTemp = StrTemp & " "
                         n = n + Len(Module_Ton2Dokushu.StrExamWord(IntRandomCount))
                     Loop Until n >= IntWait Or Module_Ton2Dokushu.FlagStopButton_On = True
                     If Module_Ton2Dokushu.FlagStopButton_On = True Then
                         Exit Function
                     End If
-                    t = Trim(t)
-                    s = s + t + " +"
-                    PlMakeMogishiken = s
+                    StrTemp = Trim(StrTemp)
+                    StrTempAdd = StrTempAdd + StrTemp + " +"
+                    PlMakeMogishiken = StrTempAdd
 
                 Case 3 'elseif 終了条件が（テキストファイル終了）なら
 
@@ -5125,7 +5120,7 @@ Partial Module Module_Ton2Dokushu
                     Next IntTextAdd
 
                     ' Inside Case 3 only the flag matters. Only the end code is added, because the
-                    ' start code built into s is not used in this mode.
+                    ' start code built into StrTempAdd is not used in this mode.
                     If ((intMode = 0) Xor (intMode = 1) Xor (intMode = 2) Xor ((intMode = 3) And (BlOptionAutoAddStartEndCode = True))) Then
                         StrTextAdd = StrTextAdd & " +"
                     End If
@@ -5146,21 +5141,21 @@ Partial Module Module_Ton2Dokushu
             If (intMode = 0) Xor (intMode = 1) Xor (intMode = 2) Xor ((intMode = 3) And (BlOptionJpAutoAddStartEndCode = True)) Then
                 ' Japanese start code, added under the same Or rule with
                 ' BlOptionJpAutoAddStartEndCode.
-                s = "HR HR [ﾎﾚ] "
+                StrTempAdd = "HR HR [ﾎﾚ] "
             End If
 
             Select Case intMode
 
                 Case 0 'if 終了条件が（時間終了）なら
                     Do
-                        t = t + frmMain.PlRandomCW(strWordsRange, intSpeed, intToneFreq)
+                        StrTemp = StrTemp + frmMain.PlRandomCW(strWordsRange, intSpeed, intToneFreq)
                         n = n + 1
                         If n = IntWait Or n Mod 5 = 0 Or Module_Ton2Dokushu.FlagStopButton_On = True Then
                             If Module_Ton2Dokushu.FlagStopButton_On = True Then
                                 Exit Function
                             End If
                             If n Mod 5 = 0 Then
-                                t = t + " "
+                                StrTemp = StrTemp + " "
                                 IntWait -= 1
                                 i2 += 1
                                 If i2 = 3 Then
@@ -5174,11 +5169,11 @@ Partial Module Module_Ton2Dokushu
                         End If
                     Loop
                     If n Mod 5 <> 0 Then
-                        t = t + " "
+                        StrTemp = StrTemp + " "
                     End If
-                    t = Trim(t)
-                    s = s + t + " [ﾗﾀ]"
-                    PlMakeMogishiken = s
+                    StrTemp = Trim(StrTemp)
+                    StrTempAdd = StrTempAdd + StrTemp + " [ﾗﾀ]"
+                    PlMakeMogishiken = StrTempAdd
 
                 Case 1 'elseif 終了条件が（文字数）なら
 
@@ -5189,7 +5184,7 @@ Partial Module Module_Ton2Dokushu
                         ' Gives a length from IntJpOptionLower to IntJpOptionUpper inclusive.
                         IntRandomCount = CInt(Int((IntJpOptionUpper - IntJpOptionLower + 1) * Rnd() + IntJpOptionLower))
                         Do
-                            t = t + frmMain.PlRandomCW(strWordsRange, intSpeed, intToneFreq)
+                            StrTemp = StrTemp + frmMain.PlRandomCW(strWordsRange, intSpeed, intToneFreq)
                             i2 = i2 + 1
                             n = n + 1
                         Loop Until i2 = IntRandomCount Or n >= IntWait Or Module_Ton2Dokushu.FlagStopButton_On = True
@@ -5197,7 +5192,7 @@ Partial Module Module_Ton2Dokushu
                             Exit Function
                         End If
                         If i2 = IntRandomCount Then
-                            t = t + " "
+                            StrTemp = StrTemp + " "
                             n = n + 1
                             i2 = 0
                             i3 = i3 + 1
@@ -5208,9 +5203,9 @@ Partial Module Module_Ton2Dokushu
                         End If
                     Loop Until n >= IntWait
 
-                    t = Trim(t)
-                    s = s + t + " [ﾗﾀ]"
-                    PlMakeMogishiken = s
+                    StrTemp = Trim(StrTemp)
+                    StrTempAdd = StrTempAdd + StrTemp + " [ﾗﾀ]"
+                    PlMakeMogishiken = StrTempAdd
 
                 Case 2 'elseif 終了条件が（ワード数）なら
 
@@ -5220,36 +5215,36 @@ Partial Module Module_Ton2Dokushu
                         Randomize(IntRandomCount2)  'ランダムシードをもう一度セットする
                         ' The index runs from 0 to IntMaxInputLinesWabun - 1.
                         IntRandomCount = CInt(Int(Module_Ton2Dokushu.IntMaxInputLinesWabun * Rnd() + 0))
-                        t = t & Module_Ton2Dokushu.StrExamWordWabun(IntRandomCount)
+                        StrTemp = StrTemp & Module_Ton2Dokushu.StrExamWordWabun(IntRandomCount)
                         i3 = i3 + 1
                         If i3 = 3 Then
                             IntWait = IntWait - 1
                             i3 = 0
                         End If
-                        t = t & " "
+                        StrTemp = StrTemp & " "
                         n = n + Len(Module_Ton2Dokushu.StrExamWordWabun(IntRandomCount))
                     Loop Until n >= IntWait Or Module_Ton2Dokushu.FlagStopButton_On = True
                     If Module_Ton2Dokushu.FlagStopButton_On = True Then
                         Exit Function
                     End If
 
-                    t = Trim(t)
-                    s = s + t + " [ﾗﾀ]"
-                    PlMakeMogishiken = s
+                    StrTemp = Trim(StrTemp)
+                    StrTempAdd = StrTempAdd + StrTemp + " [ﾗﾀ]"
+                    PlMakeMogishiken = StrTempAdd
 
                 Case 3 'elseif 終了条件が（テキストファイル終了）なら
 
                     IntTextMaxAdd = UBound(Module_Ton2Dokushu.StrExamSelectedJapaneseTextFile, 1)
                     For IntTextAdd = 0 To IntTextMaxAdd
-                        z = z & Module_Ton2Dokushu.StrExamSelectedJapaneseTextFile(IntTextAdd)
+                        StrTextAdd = StrTextAdd & Module_Ton2Dokushu.StrExamSelectedJapaneseTextFile(IntTextAdd)
                     Next IntTextAdd
 
                     ' Only the flag matters here, and only the Japanese end code is added.
                     If ((intMode = 0) Xor (intMode = 1) Xor (intMode = 2) Xor ((intMode = 3) And (BlOptionJpAutoAddStartEndCode = True))) Then
-                        z = z & " [ﾗﾀ]"
+                        StrTextAdd = StrTextAdd & " [ﾗﾀ]"
                     End If
                     ' Overwrites element 0 in the same way as the English text mode does.
-                    Module_Ton2Dokushu.StrExamSelectedJapaneseTextFile(0) = z
+                    Module_Ton2Dokushu.StrExamSelectedJapaneseTextFile(0) = StrTextAdd
                     PlMakeMogishiken = Module_Ton2Dokushu.StrExamSelectedJapaneseTextFile(0)
 
             End Select
