@@ -859,421 +859,421 @@ Partial Module Module_MakeToneFile
     Public Sub Make_A(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\A.wav"
-        ' wavDash gets the same upper bound as Wav_Dot before the remaining elements are appended.
+        ' WavSave gets the same upper bound as Wav_Dot before the remaining elements are appended.
         size1 = UBound(Wav_Dot)
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next
         ' A: dot dash.
-        Call Add2Data(wavDash, Wav_Dash)
+        Call Add2Data(WavSave, Wav_Dash)
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
     Public Sub Make_B(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\B.wav"
         size1 = UBound(Wav_Dash)
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next
         ' B: dash dot dot dot.
-        Call Add4Data(wavDash, Wav_Dot, Wav_Dot, Wav_Dot)
+        Call Add4Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dot)
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
     Public Sub Make_C(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\C.wav"
         size1 = UBound(Wav_Dash)                                                                                                                        ''使用データと同じ数のバイト分配列を準備する
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next
         ' C: dash dot dash dot.
-        Call Add4Data(wavDash, Wav_Dot, Wav_Dash, Wav_Dot)
+        Call Add4Data(WavSave, Wav_Dot, Wav_Dash, Wav_Dot)
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
 
     Public Sub Make_D(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\D.wav"
         size1 = UBound(Wav_Dash)
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next
         ' D: dash dot dot.
-        Call Add3Data(wavDash, Wav_Dot, Wav_Dot)
+        Call Add3Data(WavSave, Wav_Dot, Wav_Dot)
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
     Public Sub Make_E(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
-        Dim wavDash() As Short
+        Dim WavSave() As Short
 
         fname = Application.StartupPath & "\Sound\E.wav"
-        ' Assigning an array copies only the reference, so wavDash and Wav_Dot are the same array
-        ' until wavDash is given a new one.
-        wavDash = Wav_Dot
+        ' Assigning an array copies only the reference, so WavSave and Wav_Dot are the same array
+        ' until WavSave is given a new one.
+        WavSave = Wav_Dot
         If Speed <= 80 Then
-            Call AddSilence(wavDash, lngSampling, 0, 0)
+            Call AddSilence(WavSave, lngSampling, 0, 0)
         ElseIf Speed > 80 And Speed < 120 Then
-            Call AddSilence(wavDash, lngSampling, 0, IntDot * 1)
+            Call AddSilence(WavSave, lngSampling, 0, IntDot * 1)
         ElseIf Speed >= 120 And Speed < 160 Then
-            Call AddSilence(wavDash, lngSampling, 0, IntDot * 2)
+            Call AddSilence(WavSave, lngSampling, 0, IntDot * 2)
         ElseIf Speed >= 160 Then
-            Call AddSilence(wavDash, lngSampling, 0, IntDot * 3)
+            Call AddSilence(WavSave, lngSampling, 0, IntDot * 3)
         End If
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
 
     Public Sub Make_F(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\F.wav"
         size1 = UBound(Wav_Dot)
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next
         ' F: dot dot dash dot.
-        Call Add4Data(wavDash, Wav_Dot, Wav_Dash, Wav_Dot)
+        Call Add4Data(WavSave, Wav_Dot, Wav_Dash, Wav_Dot)
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
 
     Public Sub Make_G(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\G.wav"
         size1 = UBound(Wav_Dash)
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next
         ' G: dash dash dot.
-        Call Add3Data(wavDash, Wav_Dash, Wav_Dot)
+        Call Add3Data(WavSave, Wav_Dash, Wav_Dot)
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
     Public Sub Make_H(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\H.wav"
         size1 = UBound(Wav_Dot)
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next
         ' H: dot dot dot dot.
-        Call Add4Data(wavDash, Wav_Dot, Wav_Dot, Wav_Dot)
+        Call Add4Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dot)
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
     Public Sub Make_I(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\I.wav"
         size1 = UBound(Wav_Dot)
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next
         ' I: dot dot.
-        Call Add2Data(wavDash, Wav_Dot)
+        Call Add2Data(WavSave, Wav_Dot)
         ' Same speed bands as Make_E. The silence goes after both dots.
         If Speed <= 80 Then
-            Call AddSilence(wavDash, lngSampling, 0, 0)
+            Call AddSilence(WavSave, lngSampling, 0, 0)
         ElseIf Speed > 80 And Speed < 120 Then
-            Call AddSilence(wavDash, lngSampling, 0, IntDot * 1)
+            Call AddSilence(WavSave, lngSampling, 0, IntDot * 1)
         ElseIf Speed >= 120 And Speed < 160 Then
-            Call AddSilence(wavDash, lngSampling, 0, IntDot * 2)
+            Call AddSilence(WavSave, lngSampling, 0, IntDot * 2)
         ElseIf Speed >= 160 Then
-            Call AddSilence(wavDash, lngSampling, 0, IntDot * 3)
+            Call AddSilence(WavSave, lngSampling, 0, IntDot * 3)
         End If
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
 
     Public Sub Make_J(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\J.wav"
         size1 = UBound(Wav_Dot)
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next
         ' J: dot dash dash dash.
-        Call Add4Data(wavDash, Wav_Dash, Wav_Dash, Wav_Dash)
+        Call Add4Data(WavSave, Wav_Dash, Wav_Dash, Wav_Dash)
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
 
     Public Sub Make_K(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\K.wav"
         size1 = UBound(Wav_Dash)
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next
         ' K: dash dot dash.
-        Call Add3Data(wavDash, Wav_Dot, Wav_Dash)
+        Call Add3Data(WavSave, Wav_Dot, Wav_Dash)
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
 
     Public Sub Make_L(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\L.wav"
         size1 = UBound(Wav_Dot)
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next
         ' L: dot dash dot dot.
-        Call Add4Data(wavDash, Wav_Dash, Wav_Dot, Wav_Dot)
+        Call Add4Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dot)
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
     Public Sub Make_M(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\M.wav"
         size1 = UBound(Wav_Dash)
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next
         ' M: dash dash.
-        Call Add2Data(wavDash, Wav_Dash)
+        Call Add2Data(WavSave, Wav_Dash)
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
     Public Sub Make_N(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\N.wav"
         size1 = UBound(Wav_Dash)
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next
         ' N: dash dot.
-        Call Add2Data(wavDash, Wav_Dot)
+        Call Add2Data(WavSave, Wav_Dot)
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
 
     Public Sub Make_O(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\O.wav"
         size1 = UBound(Wav_Dash)
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next
         ' O: dash dash dash.
-        Call Add3Data(wavDash, Wav_Dash, Wav_Dash)
+        Call Add3Data(WavSave, Wav_Dash, Wav_Dash)
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
 
     Public Sub Make_P(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\P.wav"
         size1 = UBound(Wav_Dot)
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next
         ' P: dot dash dash dot.
-        Call Add4Data(wavDash, Wav_Dash, Wav_Dash, Wav_Dot)
+        Call Add4Data(WavSave, Wav_Dash, Wav_Dash, Wav_Dot)
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
 
     Public Sub Make_Q(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\Q.wav"
         size1 = UBound(Wav_Dash)
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next
         ' Q: dash dash dot dash.
-        Call Add4Data(wavDash, Wav_Dash, Wav_Dot, Wav_Dash)
+        Call Add4Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dash)
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
 
     Public Sub Make_R(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\R.wav"
         size1 = UBound(Wav_Dot)
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next
         ' R: dot dash dot.
-        Call Add3Data(wavDash, Wav_Dash, Wav_Dot)
+        Call Add3Data(WavSave, Wav_Dash, Wav_Dot)
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
     Public Sub Make_S(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\S.wav"
         size1 = UBound(Wav_Dot)
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next
         ' S: dot dot dot.
-        Call Add3Data(wavDash, Wav_Dot, Wav_Dot)
+        Call Add3Data(WavSave, Wav_Dot, Wav_Dot)
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
     Public Sub Make_T(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
-        Dim wavDash() As Short
+        Dim WavSave() As Short
 
         fname = Application.StartupPath & "\Sound\T.wav"
-        ' As in Make_E, wavDash starts as the very array held in Wav_Dash, not a copy.
-        wavDash = Wav_Dash
+        ' As in Make_E, WavSave starts as the very array held in Wav_Dash, not a copy.
+        WavSave = Wav_Dash
         ' At speed 80 or below AddSilence is not called at all. The other bands match Make_E: 81
         ' to 119 adds IntDot once, 120 to 159 twice, and 160 and up three times.
         If Speed > 80 And Speed < 120 Then
-            Call AddSilence(wavDash, lngSampling, 0, IntDot * 1)
+            Call AddSilence(WavSave, lngSampling, 0, IntDot * 1)
         ElseIf Speed >= 120 And Speed < 160 Then
-            Call AddSilence(wavDash, lngSampling, 0, IntDot * 2)
+            Call AddSilence(WavSave, lngSampling, 0, IntDot * 2)
         ElseIf Speed >= 160 Then
-            Call AddSilence(wavDash, lngSampling, 0, IntDot * 3)
+            Call AddSilence(WavSave, lngSampling, 0, IntDot * 3)
         End If
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
     Public Sub Make_U(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\U.wav"
         size1 = UBound(Wav_Dot)
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next
         ' U: dot dot dash.
-        Call Add3Data(wavDash, Wav_Dot, Wav_Dash)
+        Call Add3Data(WavSave, Wav_Dot, Wav_Dash)
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
 
     Public Sub Make_V(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\V.wav"
         size1 = UBound(Wav_Dot)
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next
         ' V: dot dot dot dash.
-        Call Add4Data(wavDash, Wav_Dot, Wav_Dot, Wav_Dash)
+        Call Add4Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dash)
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
 
     Public Sub Make_W(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim fname As String
         Dim size1 As Integer
-        Dim wavDash() As Short
+        Dim WavSave() As Short
         Dim i As Integer
 
         fname = Application.StartupPath & "\Sound\W.wav"
         size1 = UBound(Wav_Dot)
-        ReDim Preserve wavDash(size1)
+        ReDim Preserve WavSave(size1)
         For i = 1 To size1
-            wavDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next
         ' W: dot dash dash.
-        Call Add3Data(wavDash, Wav_Dash, Wav_Dash)
+        Call Add3Data(WavSave, Wav_Dash, Wav_Dash)
         Call writeWavHeader(lngSampling, 1, 16, fname)
-        Call writeData(wavDash, fname)
+        Call writeData(WavSave, fname)
     End Sub
 
 End Module
@@ -1956,35 +1956,35 @@ Partial Module Module_MakeToneFile
         ' size and the copy loop must read the same sample, or the loop runs past the shorter
         ' array.
         Dim size As Integer = UBound(Wav_Dot)
-        Dim WaveDash() As Short
+        Dim WavSave() As Short
         ' ReDim Preserve on this still-empty local creates a fresh array of size + 1 elements
-        ' (indices 0 to size). Writes into WaveDash therefore cannot reach the shared Wav_Dot.
-        ReDim Preserve WaveDash(size)
+        ' (indices 0 to size). Writes into WavSave therefore cannot reach the shared Wav_Dot.
+        ReDim Preserve WavSave(size)
         Dim i As Integer
-        ' The copy starts at index 1, so element 0 of WaveDash keeps its default of zero and
+        ' The copy starts at index 1, so element 0 of WavSave keeps its default of zero and
         ' elements 1 to size match Wav_Dot.
         For i = 1 To size
-            WaveDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next i
 
-        Add2Data(WaveDash, Wav_Dot)
+        Add2Data(WavSave, Wav_Dot)
         ' Exactly one branch runs for any Speed. 80 still falls in the first tier, while 120 and
         ' 160 each open the next one. Speed 119 passes IntDot * 1, and Speed 120 passes IntDot *
         ' 2.
         If Speed <= 80 Then
-            AddSilence(WaveDash, lngSampling, 0, 0)
+            AddSilence(WavSave, lngSampling, 0, 0)
         ElseIf Speed > 80 And Speed < 120 Then
-            AddSilence(WaveDash, lngSampling, 0, IntDot * 1)
+            AddSilence(WavSave, lngSampling, 0, IntDot * 1)
         ElseIf Speed >= 120 And Speed < 160 Then
-            AddSilence(WaveDash, lngSampling, 0, IntDot * 2)
+            AddSilence(WavSave, lngSampling, 0, IntDot * 2)
         ElseIf Speed >= 160 Then
-            AddSilence(WaveDash, lngSampling, 0, IntDot * 3)
+            AddSilence(WavSave, lngSampling, 0, IntDot * 3)
         End If
 
         ' Every builder calls writeWavHeader before writeData on the same file name beside the
         ' executable.
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
     End Sub
     ''' <summary>
     ''' Writes Jp_WO.wav: ".---".
@@ -1992,17 +1992,17 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_WO(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_WO.wav"
         Dim size As Integer = UBound(Wav_Dot)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next i
 
-        Add4Data(WaveDash, Wav_Dash, Wav_Dash, Wav_Dash)
+        Add4Data(WavSave, Wav_Dash, Wav_Dash, Wav_Dash)
 
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2011,16 +2011,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_WA(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_WA.wav"
         Dim size As Integer = UBound(Wav_Dash)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next i
 
-        Add3Data(WaveDash, Wav_Dot, Wav_Dash)
+        Add3Data(WavSave, Wav_Dot, Wav_Dash)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2029,16 +2029,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_KA(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_KA.wav"
         Dim size As Integer = UBound(Wav_Dot)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next i
 
-        Add4Data(WaveDash, Wav_Dash, Wav_Dot, Wav_Dot)
+        Add4Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dot)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2047,16 +2047,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_YO(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_YO.wav"
         Dim size As Integer = UBound(Wav_Dash)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next i
 
-        Add2Data(WaveDash, Wav_Dash)
+        Add2Data(WavSave, Wav_Dash)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2065,16 +2065,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_TA(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_TA.wav"
         Dim size As Integer = UBound(Wav_Dash)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next i
 
-        Add2Data(WaveDash, Wav_Dot)
+        Add2Data(WavSave, Wav_Dot)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2083,16 +2083,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_RE(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_RE.wav"
         Dim size As Integer = UBound(Wav_Dash)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next i
 
-        Add3Data(WaveDash, Wav_Dash, Wav_Dash)
+        Add3Data(WavSave, Wav_Dash, Wav_Dash)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2101,16 +2101,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_TSU(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_TSU.wav"
         Dim size As Integer = UBound(Wav_Dot)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next i
 
-        Add4Data(WaveDash, Wav_Dash, Wav_Dash, Wav_Dot)
+        Add4Data(WavSave, Wav_Dash, Wav_Dash, Wav_Dot)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2119,16 +2119,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_NE(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_NE.wav"
         Dim size As Integer = UBound(Wav_Dash)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next i
 
-        Add4Data(WaveDash, Wav_Dash, Wav_Dot, Wav_Dash)
+        Add4Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dash)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2137,16 +2137,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_NA(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_NA.wav"
         Dim size As Integer = UBound(Wav_Dot)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next i
 
-        Add3Data(WaveDash, Wav_Dash, Wav_Dot)
+        Add3Data(WavSave, Wav_Dash, Wav_Dot)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2155,16 +2155,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_RA(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_RA.wav"
         Dim size As Integer = UBound(Wav_Dot)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next i
 
-        Add3Data(WaveDash, Wav_Dot, Wav_Dot)
+        Add3Data(WavSave, Wav_Dot, Wav_Dot)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2172,24 +2172,24 @@ Partial Module Module_MakeToneFile
     ''' </summary>
     Public Sub Make_Jp_MU(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_MU.wav"
-        Dim WaveDash() As Short
-        ' WaveDash refers to the same array as Wav_Dash here, not a copy. Anything that writes
+        Dim WavSave() As Short
+        ' WavSave refers to the same array as Wav_Dash here, not a copy. Anything that writes
         ' into its existing elements therefore also changes the dash sample that every later
         ' builder copies from.
-        WaveDash = Wav_Dash
+        WavSave = Wav_Dash
         ' Below 81 no silence call is made at all, whereas Make_Jp_DAKUTEN passes zero. Above that
         ' the tiers match: 100 gives IntDot * 1, 150 gives IntDot * 2, and 160 or more gives
         ' IntDot * 3.
         If Speed > 80 And Speed < 120 Then
-            AddSilence(WaveDash, lngSampling, 0, IntDot * 1)
+            AddSilence(WavSave, lngSampling, 0, IntDot * 1)
         ElseIf Speed >= 120 And Speed < 160 Then
-            AddSilence(WaveDash, lngSampling, 0, IntDot * 2)
+            AddSilence(WavSave, lngSampling, 0, IntDot * 2)
         ElseIf Speed >= 160 Then
-            AddSilence(WaveDash, lngSampling, 0, IntDot * 3)
+            AddSilence(WavSave, lngSampling, 0, IntDot * 3)
         End If
 
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2198,16 +2198,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_U(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_U.wav"
         Dim size As Integer = UBound(Wav_Dot)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next i
 
-        Add3Data(WaveDash, Wav_Dot, Wav_Dash)
+        Add3Data(WavSave, Wav_Dot, Wav_Dash)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2216,17 +2216,17 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_KU(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_KU.wav"
         Dim size As Integer = UBound(Wav_Dot)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next i
 
-        Add4Data(WaveDash, Wav_Dot, Wav_Dot, Wav_Dash)
+        Add4Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dash)
 
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2235,16 +2235,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_YA(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_YA.wav"
         Dim size As Integer = UBound(Wav_Dot)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next i
 
-        Add3Data(WaveDash, Wav_Dash, Wav_Dash)
+        Add3Data(WavSave, Wav_Dash, Wav_Dash)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2253,17 +2253,17 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_MA(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_MA.wav"
         Dim size As Integer = UBound(Wav_Dash)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next i
 
-        Add4Data(WaveDash, Wav_Dot, Wav_Dot, Wav_Dash)
+        Add4Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dash)
 
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2272,17 +2272,17 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_KE(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_KE.wav"
         Dim size As Integer = UBound(Wav_Dash)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next i
 
-        Add4Data(WaveDash, Wav_Dot, Wav_Dash, Wav_Dash)
+        Add4Data(WavSave, Wav_Dot, Wav_Dash, Wav_Dash)
 
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2291,16 +2291,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_HU(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_HU.wav"
         Dim size As Integer = UBound(Wav_Dash)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next i
 
-        Add4Data(WaveDash, Wav_Dash, Wav_Dot, Wav_Dot)
+        Add4Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dot)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2309,16 +2309,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_A(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_A.wav"
         Dim size As Integer = UBound(Wav_Dash)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next i
 
-        Add5Data(WaveDash, Wav_Dash, Wav_Dot, Wav_Dash, Wav_Dash)
+        Add5Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dash, Wav_Dash)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2327,16 +2327,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_E(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_E.wav"
         Dim size As Integer = UBound(Wav_Dash)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next i
 
-        Add5Data(WaveDash, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dash)
+        Add5Data(WavSave, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dash)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2345,16 +2345,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_O(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_O.wav"
         Dim size As Integer = UBound(Wav_Dot)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next i
 
-        Add5Data(WaveDash, Wav_Dash, Wav_Dot, Wav_Dot, Wav_Dot)
+        Add5Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dot, Wav_Dot)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2363,16 +2363,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_KI(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_KI.wav"
         Dim size As Integer = UBound(Wav_Dash)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next i
 
-        Add5Data(WaveDash, Wav_Dot, Wav_Dash, Wav_Dot, Wav_Dot)
+        Add5Data(WavSave, Wav_Dot, Wav_Dash, Wav_Dot, Wav_Dot)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2381,17 +2381,17 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_KO(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_KO.wav"
         Dim size As Integer = UBound(Wav_Dash)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next i
 
-        Add4Data(WaveDash, Wav_Dash, Wav_Dash, Wav_Dash)
+        Add4Data(WavSave, Wav_Dash, Wav_Dash, Wav_Dash)
 
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2400,17 +2400,17 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_SA(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_SA.wav"
         Dim size As Integer = UBound(Wav_Dash)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next i
 
-        Add5Data(WaveDash, Wav_Dot, Wav_Dash, Wav_Dot, Wav_Dash)
+        Add5Data(WavSave, Wav_Dot, Wav_Dash, Wav_Dot, Wav_Dash)
 
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2419,17 +2419,17 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_SHI(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_SHI.wav"
         Dim size As Integer = UBound(Wav_Dash)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next i
 
-        Add5Data(WaveDash, Wav_Dash, Wav_Dot, Wav_Dash, Wav_Dot)
+        Add5Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dash, Wav_Dot)
 
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2438,16 +2438,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_SU(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_SU.wav"
         Dim size As Integer = UBound(Wav_Dash)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next i
 
-        Add5Data(WaveDash, Wav_Dash, Wav_Dash, Wav_Dot, Wav_Dash)
+        Add5Data(WavSave, Wav_Dash, Wav_Dash, Wav_Dot, Wav_Dash)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2456,16 +2456,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_SE(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_SE.wav"
         Dim size As Integer = UBound(Wav_Dot)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next i
 
-        Add5Data(WaveDash, Wav_Dash, Wav_Dash, Wav_Dash, Wav_Dot)
+        Add5Data(WavSave, Wav_Dash, Wav_Dash, Wav_Dash, Wav_Dot)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2474,17 +2474,17 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_SO(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_SO.wav"
         Dim size As Integer = UBound(Wav_Dash)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next i
 
-        Add4Data(WaveDash, Wav_Dash, Wav_Dash, Wav_Dot)
+        Add4Data(WavSave, Wav_Dash, Wav_Dash, Wav_Dot)
 
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2493,17 +2493,17 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_TE(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_TE.wav"
         Dim size As Integer = UBound(Wav_Dot)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next i
 
-        Add5Data(WaveDash, Wav_Dash, Wav_Dot, Wav_Dash, Wav_Dash)
+        Add5Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dash, Wav_Dash)
 
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2512,18 +2512,18 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_TO(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_TO.wav"
         Dim size As Integer = UBound(Wav_Dot)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next i
 
-        Add5Data(WaveDash, Wav_Dot, Wav_Dash, Wav_Dot, Wav_Dot)
+        Add5Data(WavSave, Wav_Dot, Wav_Dash, Wav_Dot, Wav_Dot)
 
 
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2532,17 +2532,17 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_NO(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_NO.wav"
         Dim size As Integer = UBound(Wav_Dot)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next i
 
-        Add4Data(WaveDash, Wav_Dot, Wav_Dash, Wav_Dash)
+        Add4Data(WavSave, Wav_Dot, Wav_Dash, Wav_Dash)
 
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2551,16 +2551,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_HI(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_HI.wav"
         Dim size As Integer = UBound(Wav_Dash)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next i
 
-        Add5Data(WaveDash, Wav_Dash, Wav_Dot, Wav_Dot, Wav_Dash)
+        Add5Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dot, Wav_Dash)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2569,16 +2569,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_MI(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_MI.wav"
         Dim size As Integer = UBound(Wav_Dot)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next i
 
-        Add5Data(WaveDash, Wav_Dot, Wav_Dash, Wav_Dot, Wav_Dash)
+        Add5Data(WavSave, Wav_Dot, Wav_Dash, Wav_Dot, Wav_Dash)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2587,16 +2587,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_ME(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_ME.wav"
         Dim size As Integer = UBound(Wav_Dash)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next i
 
-        Add5Data(WaveDash, Wav_Dot, Wav_Dot, Wav_Dot, Wav_Dash)
+        Add5Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dot, Wav_Dash)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
     ''' <summary>
@@ -2605,16 +2605,16 @@ Partial Module Module_MakeToneFile
     Public Sub Make_Jp_MO(ByVal Speed As Integer, ByVal intFrequency As Integer, ByVal lngSampling As Long)
         Dim filename As String = Application.StartupPath & "\" & "Sound" & "\" & "Jp_MO.wav"
         Dim size As Integer = UBound(Wav_Dash)
-        Dim WaveDash() As Short
-        ReDim Preserve WaveDash(size)
+        Dim WavSave() As Short
+        ReDim Preserve WavSave(size)
         Dim i As Integer
         For i = 1 To size
-            WaveDash(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next i
 
-        Add5Data(WaveDash, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dot)
+        Add5Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dot)
         writeWavHeader(lngSampling, 1, 16, filename)
-        writeData(WaveDash, filename)
+        writeData(WavSave, filename)
 
     End Sub
 End Module
@@ -3360,26 +3360,26 @@ Partial Module Module_MakeToneFile
         strWav = Application.StartupPath & "\Sound\Jp_ZE.wav"
 
         '■コピー
-        Dim DotData() As Short
+        Dim WavSave() As Short
         Dim DotDataCount As Integer
         DotDataCount = UBound(Wav_Dot)
-        ' DotData starts unassigned, so ReDim Preserve only allocates DotDataCount + 1 elements.
+        ' WavSave starts unassigned, so ReDim Preserve only allocates DotDataCount + 1 elements.
         ' For a UBound of 2399 that is 2400 elements, indices 0 to 2399.
-        ReDim Preserve DotData(DotDataCount)
-        ' Copying into a local buffer means the appends below work on DotData and not on the
+        ReDim Preserve WavSave(DotDataCount)
+        ' Copying into a local buffer means the appends below work on WavSave and not on the
         ' shared Wav_Dot, which the next procedure copies again.
         For i = 1 To DotDataCount
-            DotData(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next
 
         '■(Dash+Dash+Dash+Dot)追加
-        Call Add5Data(DotData, Wav_Dash, Wav_Dash, Wav_Dash, Wav_Dot)
+        Call Add5Data(WavSave, Wav_Dash, Wav_Dash, Wav_Dash, Wav_Dot)
 
         '■最後に無音追加（１単語単位）
-        Call AddSilence(DotData, lngSampling, 0, IntDot * 3)
+        Call AddSilence(WavSave, lngSampling, 0, IntDot * 3)
 
         '■１文字単位の無音追加
-        Call Add3Data(DotData, Wav_Dot, Wav_Dot)
+        Call Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
         ' By this point the character is followed by a gap of IntDot * 3 (3600 for an IntDot of
         ' 1200) and then two dots, the Wabun voiced mark. The gap makes the mark sound as a
@@ -3388,7 +3388,7 @@ Partial Module Module_MakeToneFile
         ' writeData uses the same path and runs after writeWavHeader, so the samples follow the
         ' header. lngSampling is the rate given to both AddSilence and the header, so the gap
         ' length and the declared rate agree.
-        Call writeData(DotData, strWav)
+        Call writeData(WavSave, strWav)
 
     End Sub
 
@@ -3407,25 +3407,25 @@ Partial Module Module_MakeToneFile
         strWav = Application.StartupPath & "\Sound\Jp_ZO.wav"
 
         '■コピー
-        Dim DotData() As Short
+        Dim WavSave() As Short
         Dim DotDataCount As Integer
         DotDataCount = UBound(Wav_Dash)
-        ReDim Preserve DotData(DotDataCount)
+        ReDim Preserve WavSave(DotDataCount)
         For i = 1 To DotDataCount
-            DotData(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next
 
         '■(Dash+Dash+Dot) 追加
-        Call Add4Data(DotData, Wav_Dash, Wav_Dash, Wav_Dot)
+        Call Add4Data(WavSave, Wav_Dash, Wav_Dash, Wav_Dot)
 
         '■最後に無音追加（１単語単位）
-        Call AddSilence(DotData, lngSampling, 0, IntDot * 3)
+        Call AddSilence(WavSave, lngSampling, 0, IntDot * 3)
 
         '■１文字単位の無音追加
-        Call Add3Data(DotData, Wav_Dot, Wav_Dot)
+        Call Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
         Call writeWavHeader(lngSampling, 1, 16, strWav)
-        Call writeData(DotData, strWav)
+        Call writeData(WavSave, strWav)
 
     End Sub
 
@@ -3444,25 +3444,25 @@ Partial Module Module_MakeToneFile
         strWav = Application.StartupPath & "\Sound\Jp_DA.wav"
 
         '■コピー
-        Dim DotData() As Short
+        Dim WavSave() As Short
         Dim DotDataCount As Integer
         DotDataCount = UBound(Wav_Dash)
-        ReDim Preserve DotData(DotDataCount)
+        ReDim Preserve WavSave(DotDataCount)
         For i = 1 To DotDataCount
-            DotData(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next
 
         '■(Dash + Dot) 追加
-        Call Add2Data(DotData, Wav_Dot)
+        Call Add2Data(WavSave, Wav_Dot)
 
         '■最後に無音追加（１単語単位）
-        Call AddSilence(DotData, lngSampling, 0, IntDot * 3)
+        Call AddSilence(WavSave, lngSampling, 0, IntDot * 3)
 
         '■１文字単位の無音追加
-        Call Add3Data(DotData, Wav_Dot, Wav_Dot)
+        Call Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
         Call writeWavHeader(lngSampling, 1, 16, strWav)
-        Call writeData(DotData, strWav)
+        Call writeData(WavSave, strWav)
 
     End Sub
 
@@ -3481,25 +3481,25 @@ Partial Module Module_MakeToneFile
         strWav = Application.StartupPath & "\Sound\Jp_DI.wav"
 
         '■コピー
-        Dim DotData() As Short
+        Dim WavSave() As Short
         Dim DotDataCount As Integer
         DotDataCount = UBound(Wav_Dot)
-        ReDim Preserve DotData(DotDataCount)
+        ReDim Preserve WavSave(DotDataCount)
         For i = 1 To DotDataCount
-            DotData(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next
 
         '■(Dot + Dash + Dot) 追加
-        Call Add4Data(DotData, Wav_Dot, Wav_Dash, Wav_Dot)
+        Call Add4Data(WavSave, Wav_Dot, Wav_Dash, Wav_Dot)
 
         '■最後に無音追加（１単語単位）
-        Call AddSilence(DotData, lngSampling, 0, IntDot * 3)
+        Call AddSilence(WavSave, lngSampling, 0, IntDot * 3)
 
         '■１文字単位の無音追加
-        Call Add3Data(DotData, Wav_Dot, Wav_Dot)
+        Call Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
         Call writeWavHeader(lngSampling, 1, 16, strWav)
-        Call writeData(DotData, strWav)
+        Call writeData(WavSave, strWav)
 
     End Sub
 
@@ -3518,25 +3518,25 @@ Partial Module Module_MakeToneFile
         strWav = Application.StartupPath & "\Sound\Jp_DU.wav"
 
         '■コピー
-        Dim DotData() As Short
+        Dim WavSave() As Short
         Dim DotDataCount As Integer
         DotDataCount = UBound(Wav_Dot)
-        ReDim Preserve DotData(DotDataCount)
+        ReDim Preserve WavSave(DotDataCount)
         For i = 1 To DotDataCount
-            DotData(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next
 
         '■(Dash + Dash + Dot)　追加
-        Call Add4Data(DotData, Wav_Dash, Wav_Dash, Wav_Dot)
+        Call Add4Data(WavSave, Wav_Dash, Wav_Dash, Wav_Dot)
 
         '■最後に無音追加（１単語単位）
-        Call AddSilence(DotData, lngSampling, 0, IntDot * 3)
+        Call AddSilence(WavSave, lngSampling, 0, IntDot * 3)
 
         '■１文字単位の無音追加
-        Call Add3Data(DotData, Wav_Dot, Wav_Dot)
+        Call Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
         Call writeWavHeader(lngSampling, 1, 16, strWav)
-        Call writeData(DotData, strWav)
+        Call writeData(WavSave, strWav)
 
     End Sub
 
@@ -3555,25 +3555,25 @@ Partial Module Module_MakeToneFile
         strWav = Application.StartupPath & "\Sound\Jp_DE.wav"
 
         '■コピー
-        Dim DotData() As Short
+        Dim WavSave() As Short
         Dim DotDataCount As Integer
         DotDataCount = UBound(Wav_Dot)
-        ReDim Preserve DotData(DotDataCount)
+        ReDim Preserve WavSave(DotDataCount)
         For i = 1 To DotDataCount
-            DotData(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next
 
         '■(Dash+Dot+Dash+Dash) 追加
-        Call Add5Data(DotData, Wav_Dash, Wav_Dot, Wav_Dash, Wav_Dash)
+        Call Add5Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dash, Wav_Dash)
 
         '■最後に無音追加（１単語単位）
-        Call AddSilence(DotData, lngSampling, 0, IntDot * 3)
+        Call AddSilence(WavSave, lngSampling, 0, IntDot * 3)
 
         '■１文字単位の無音追加
-        Call Add3Data(DotData, Wav_Dot, Wav_Dot)
+        Call Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
         Call writeWavHeader(lngSampling, 1, 16, strWav)
-        Call writeData(DotData, strWav)
+        Call writeData(WavSave, strWav)
 
     End Sub
 
@@ -3592,25 +3592,25 @@ Partial Module Module_MakeToneFile
         strWav = Application.StartupPath & "\Sound\Jp_DO.wav"
 
         '■コピー
-        Dim DotData() As Short
+        Dim WavSave() As Short
         Dim DotDataCount As Integer
         DotDataCount = UBound(Wav_Dot)
-        ReDim Preserve DotData(DotDataCount)
+        ReDim Preserve WavSave(DotDataCount)
         For i = 1 To DotDataCount
-            DotData(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next
 
         '■(Dot+Dash+Dot+Dot）追加
-        Call Add5Data(DotData, Wav_Dot, Wav_Dash, Wav_Dot, Wav_Dot)
+        Call Add5Data(WavSave, Wav_Dot, Wav_Dash, Wav_Dot, Wav_Dot)
 
         '■最後に無音追加（１単語単位）
-        Call AddSilence(DotData, lngSampling, 0, IntDot * 3)
+        Call AddSilence(WavSave, lngSampling, 0, IntDot * 3)
 
         '■１文字単位の無音追加
-        Call Add3Data(DotData, Wav_Dot, Wav_Dot)
+        Call Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
         Call writeWavHeader(lngSampling, 1, 16, strWav)
-        Call writeData(DotData, strWav)
+        Call writeData(WavSave, strWav)
 
     End Sub
 
@@ -3629,25 +3629,25 @@ Partial Module Module_MakeToneFile
         strWav = Application.StartupPath & "\Sound\Jp_BA.wav"
 
         '■コピー
-        Dim DotData() As Short
+        Dim WavSave() As Short
         Dim DotDataCount As Integer
         DotDataCount = UBound(Wav_Dash)
-        ReDim Preserve DotData(DotDataCount)
+        ReDim Preserve WavSave(DotDataCount)
         For i = 1 To DotDataCount
-            DotData(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next
 
         '■(Dash+Dot+Dot+Dot) 追加
-        Call Add4Data(DotData, Wav_Dot, Wav_Dot, Wav_Dot)
+        Call Add4Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dot)
 
         '■最後に無音追加（１単語単位）
-        Call AddSilence(DotData, lngSampling, 0, IntDot * 3)
+        Call AddSilence(WavSave, lngSampling, 0, IntDot * 3)
 
         '■１文字単位の無音追加
-        Call Add3Data(DotData, Wav_Dot, Wav_Dot)
+        Call Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
         Call writeWavHeader(lngSampling, 1, 16, strWav)
-        Call writeData(DotData, strWav)
+        Call writeData(WavSave, strWav)
 
     End Sub
 
@@ -3666,25 +3666,25 @@ Partial Module Module_MakeToneFile
         strWav = Application.StartupPath & "\Sound\Jp_BI.wav"
 
         '■コピー
-        Dim DotData() As Short
+        Dim WavSave() As Short
         Dim DotDataCount As Integer
         DotDataCount = UBound(Wav_Dash)
-        ReDim Preserve DotData(DotDataCount)
+        ReDim Preserve WavSave(DotDataCount)
         For i = 1 To DotDataCount
-            DotData(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next
 
         '■(Dash + Dot + Dot + Dash)追加
-        Call Add5Data(DotData, Wav_Dash, Wav_Dot, Wav_Dot, Wav_Dash)
+        Call Add5Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dot, Wav_Dash)
 
         '■最後に無音追加（１単語単位）
-        Call AddSilence(DotData, lngSampling, 0, IntDot * 3)
+        Call AddSilence(WavSave, lngSampling, 0, IntDot * 3)
 
         '■１文字単位の無音追加
-        Call Add3Data(DotData, Wav_Dot, Wav_Dot)
+        Call Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
         Call writeWavHeader(lngSampling, 1, 16, strWav)
-        Call writeData(DotData, strWav)
+        Call writeData(WavSave, strWav)
 
     End Sub
 
@@ -3703,25 +3703,25 @@ Partial Module Module_MakeToneFile
         strWav = Application.StartupPath & "\Sound\Jp_BU.wav"
 
         '■コピー
-        Dim DotData() As Short
+        Dim WavSave() As Short
         Dim DotDataCount As Integer
         DotDataCount = UBound(Wav_Dash)
-        ReDim Preserve DotData(DotDataCount)
+        ReDim Preserve WavSave(DotDataCount)
         For i = 1 To DotDataCount
-            DotData(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next
 
         '■(Dash+Dash+Dot+Dot) 追加
-        Call Add4Data(DotData, Wav_Dash, Wav_Dot, Wav_Dot)
+        Call Add4Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dot)
 
         '■最後に無音追加（１単語単位）
-        Call AddSilence(DotData, lngSampling, 0, IntDot * 3)
+        Call AddSilence(WavSave, lngSampling, 0, IntDot * 3)
 
         '■１文字単位の無音追加
-        Call Add3Data(DotData, Wav_Dot, Wav_Dot)
+        Call Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
         Call writeWavHeader(lngSampling, 1, 16, strWav)
-        Call writeData(DotData, strWav)
+        Call writeData(WavSave, strWav)
 
     End Sub
 
@@ -3740,23 +3740,23 @@ Partial Module Module_MakeToneFile
         strWav = Application.StartupPath & "\Sound\Jp_BE.wav"
 
         '■コピー
-        Dim DotData() As Short
+        Dim WavSave() As Short
         Dim DotDataCount As Integer
         ' This kana is a single dot in Wabun, so nothing is appended before the gap.
         DotDataCount = UBound(Wav_Dot)
-        ReDim Preserve DotData(DotDataCount)
+        ReDim Preserve WavSave(DotDataCount)
         For i = 1 To DotDataCount
-            DotData(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next
 
         '■最後に無音追加（１単語単位）
-        Call AddSilence(DotData, lngSampling, 0, IntDot * 3)
+        Call AddSilence(WavSave, lngSampling, 0, IntDot * 3)
 
         '■１文字単位の無音追加
-        Call Add3Data(DotData, Wav_Dot, Wav_Dot)
+        Call Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
         Call writeWavHeader(lngSampling, 1, 16, strWav)
-        Call writeData(DotData, strWav)
+        Call writeData(WavSave, strWav)
 
     End Sub
 
@@ -3775,25 +3775,25 @@ Partial Module Module_MakeToneFile
         strWav = Application.StartupPath & "\Sound\Jp_BO.wav"
 
         '■コピー
-        Dim DotData() As Short
+        Dim WavSave() As Short
         Dim DotDataCount As Integer
         DotDataCount = UBound(Wav_Dash)
-        ReDim Preserve DotData(DotDataCount)
+        ReDim Preserve WavSave(DotDataCount)
         For i = 1 To DotDataCount
-            DotData(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next
 
         '■(Dash+Dot+Dot)追加
-        Call Add3Data(DotData, Wav_Dot, Wav_Dot)
+        Call Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
         '■最後に無音追加（１単語単位）
-        Call AddSilence(DotData, lngSampling, 0, IntDot * 3)
+        Call AddSilence(WavSave, lngSampling, 0, IntDot * 3)
 
         '■１文字単位の無音追加
-        Call Add3Data(DotData, Wav_Dot, Wav_Dot)
+        Call Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
         Call writeWavHeader(lngSampling, 1, 16, strWav)
-        Call writeData(DotData, strWav)
+        Call writeData(WavSave, strWav)
 
     End Sub
 
@@ -3812,29 +3812,29 @@ Partial Module Module_MakeToneFile
         strWav = Application.StartupPath & "\Sound\Jp_PA.wav"
 
         '■コピー
-        Dim DotData() As Short
+        Dim WavSave() As Short
         Dim DotDataCount As Integer
         ' The Jp_P procedures match their Jp_B counterparts step for step, except for the mark
         ' added after the gap.
         DotDataCount = UBound(Wav_Dash)
-        ReDim Preserve DotData(DotDataCount)
+        ReDim Preserve WavSave(DotDataCount)
         For i = 1 To DotDataCount
-            DotData(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next
 
         '■(Dash+Dot+Dot+Dot) 追加
-        Call Add4Data(DotData, Wav_Dot, Wav_Dot, Wav_Dot)
+        Call Add4Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dot)
 
         '■最後に無音追加（１単語単位）
-        Call AddSilence(DotData, lngSampling, 0, IntDot * 3)
+        Call AddSilence(WavSave, lngSampling, 0, IntDot * 3)
 
         '■(Dot+Dot+Dash+Dash+Dot) 追加
-        Call Add6Data(DotData, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot)
+        Call Add6Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot)
 
         ' After the gap this character gets the five-element Wabun half-voiced mark, dot dot dash
         ' dash dot, instead of the two dots used for voiced kana.
         Call writeWavHeader(lngSampling, 1, 16, strWav)
-        Call writeData(DotData, strWav)
+        Call writeData(WavSave, strWav)
 
 
     End Sub
@@ -3854,25 +3854,25 @@ Partial Module Module_MakeToneFile
         strWav = Application.StartupPath & "\Sound\Jp_PI.wav"
 
         '■コピー
-        Dim DotData() As Short
+        Dim WavSave() As Short
         Dim DotDataCount As Integer
         DotDataCount = UBound(Wav_Dash)
-        ReDim Preserve DotData(DotDataCount)
+        ReDim Preserve WavSave(DotDataCount)
         For i = 1 To DotDataCount
-            DotData(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next
 
         '■(Dash+Dot+Dot+Dash) 追加
-        Call Add5Data(DotData, Wav_Dash, Wav_Dot, Wav_Dot, Wav_Dash)
+        Call Add5Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dot, Wav_Dash)
 
         '■最後に無音追加（１単語単位）
-        Call AddSilence(DotData, lngSampling, 0, IntDot * 3)
+        Call AddSilence(WavSave, lngSampling, 0, IntDot * 3)
 
         '■(Dot+Dot+Dash+Dash+Dot) 追加
-        Call Add6Data(DotData, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot)
+        Call Add6Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot)
 
         Call writeWavHeader(lngSampling, 1, 16, strWav)
-        Call writeData(DotData, strWav)
+        Call writeData(WavSave, strWav)
 
     End Sub
 
@@ -3892,25 +3892,25 @@ Partial Module Module_MakeToneFile
         strWav = Application.StartupPath & "\Sound\Jp_PU.wav"
 
         '■コピー
-        Dim DotData() As Short
+        Dim WavSave() As Short
         Dim DotDataCount As Integer
         DotDataCount = UBound(Wav_Dash)
-        ReDim Preserve DotData(DotDataCount)
+        ReDim Preserve WavSave(DotDataCount)
         For i = 1 To DotDataCount
-            DotData(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next
 
         '■(Dash + Dash + Dot + Dot) 追加
-        Call Add4Data(DotData, Wav_Dash, Wav_Dot, Wav_Dot)
+        Call Add4Data(WavSave, Wav_Dash, Wav_Dot, Wav_Dot)
 
         '■最後に無音追加（１単語単位）
-        Call AddSilence(DotData, lngSampling, 0, IntDot * 3)
+        Call AddSilence(WavSave, lngSampling, 0, IntDot * 3)
 
         '■(Dot+Dot+Dash+Dash+Dot) 追加
-        Call Add6Data(DotData, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot)
+        Call Add6Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot)
 
         Call writeWavHeader(lngSampling, 1, 16, strWav)
-        Call writeData(DotData, strWav)
+        Call writeData(WavSave, strWav)
 
     End Sub
 
@@ -3929,24 +3929,24 @@ Partial Module Module_MakeToneFile
         strWav = Application.StartupPath & "\Sound\Jp_PE.wav"
 
         '■コピー
-        Dim DotData() As Short
+        Dim WavSave() As Short
         Dim DotDataCount As Integer
         ' As in Make_Jp_BE, the tone is the copied dot alone. Only the gap and the half-voiced
         ' mark follow it.
         DotDataCount = UBound(Wav_Dot)
-        ReDim Preserve DotData(DotDataCount)
+        ReDim Preserve WavSave(DotDataCount)
         For i = 1 To DotDataCount
-            DotData(i) = Wav_Dot(i)
+            WavSave(i) = Wav_Dot(i)
         Next
 
         '■最後に無音追加（１単語単位）
-        Call AddSilence(DotData, lngSampling, 0, IntDot * 3)
+        Call AddSilence(WavSave, lngSampling, 0, IntDot * 3)
 
         '■(Dot+Dot+Dash+Dash+Dot) 追加
-        Call Add6Data(DotData, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot)
+        Call Add6Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot)
 
         Call writeWavHeader(lngSampling, 1, 16, strWav)
-        Call writeData(DotData, strWav)
+        Call writeData(WavSave, strWav)
 
     End Sub
 
@@ -3965,25 +3965,25 @@ Partial Module Module_MakeToneFile
         strWav = Application.StartupPath & "\Sound\Jp_PO.wav"
 
         '■コピー
-        Dim DotData() As Short
+        Dim WavSave() As Short
         Dim DotDataCount As Integer
         DotDataCount = UBound(Wav_Dash)
-        ReDim Preserve DotData(DotDataCount)
+        ReDim Preserve WavSave(DotDataCount)
         For i = 1 To DotDataCount
-            DotData(i) = Wav_Dash(i)
+            WavSave(i) = Wav_Dash(i)
         Next
 
         '■(Dash+Dot+Dot) 追加
-        Call Add3Data(DotData, Wav_Dot, Wav_Dot)
+        Call Add3Data(WavSave, Wav_Dot, Wav_Dot)
 
         '■最後に無音追加（１単語単位）
-        Call AddSilence(DotData, lngSampling, 0, IntDot * 3)
+        Call AddSilence(WavSave, lngSampling, 0, IntDot * 3)
 
         '■(Dot+Dot+Dash+Dash+Dot) 追加
-        Call Add6Data(DotData, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot)
+        Call Add6Data(WavSave, Wav_Dot, Wav_Dot, Wav_Dash, Wav_Dash, Wav_Dot)
 
         Call writeWavHeader(lngSampling, 1, 16, strWav)
-        Call writeData(DotData, strWav)
+        Call writeData(WavSave, strWav)
 
     End Sub
 
