@@ -44,13 +44,13 @@ Partial Module Module_MakeToneFile
 
 #Region "mkEmptyTime: no use time"
     Public Sub mkEmptyTime(ByVal Etime As Long)
-        Dim EndTime As Long
+        Dim StartTime As Long
         ' VBでの空loopは"For～Next"だと最適化される。
         ' そこで"For～Next"の使用を避けて下のようにする。
-        EndTime = timeGetTime
+        StartTime = timeGetTime
         ' The wait lasts at least Etime ms, because the loop keeps spinning while the elapsed time
         ' is still equal to Etime.
-        Do While timeGetTime - EndTime <= Etime
+        Do While timeGetTime - StartTime <= Etime
             Dim NouseLoopCount As Integer = 0 'dummy
         Loop
     End Sub
