@@ -700,9 +700,6 @@ End Module
 
 Partial Module Module_MakeToneFile
 
-
-    Public Const SND_NOSTOP As Integer = &H10
-
     ''''''''''''''''''''''''''''''
     ''6件結合
     ''''''''''''''''''''''''''''''
